@@ -1,0 +1,50 @@
+Partial Class main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AxMap1 As AxMapWinGIS.AxMap
+    Friend WithEvents MainToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnZoomIn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnZoomOut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnFullExtents As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ctrlStartYear As System.Windows.Forms.TrackBar
+    Friend WithEvents txtStartYear As System.Windows.Forms.TextBox
+    Friend WithEvents lblStartYear As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtEndYear As System.Windows.Forms.TextBox
+    Friend WithEvents ctrlEndYear As System.Windows.Forms.TrackBar
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents anim_timer As System.Windows.Forms.Timer
+    Friend WithEvents chkCities As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCounties As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRoads As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRivers As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLakes As System.Windows.Forms.CheckBox
+    Friend WithEvents mnu_map_right_click As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ZoomInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrameAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents chunkTimer As System.Windows.Forms.Timer
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents btnColorCities As System.Windows.Forms.Button
+    Friend WithEvents btnLakesColor As System.Windows.Forms.Button
+    Friend WithEvents btnRiversColor As System.Windows.Forms.Button
+    Friend WithEvents btnRoadsColor As System.Windows.Forms.Button
+    Friend WithEvents btnCountiesColor As System.Windows.Forms.Button
+    Friend WithEvents btnMapColor As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents chkDamage As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDeath As System.Windows.Forms.CheckBox
+    Friend WithEvents chkInjury As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTornado As System.Windows.Forms.CheckBox
+    Friend WithEvents TornadHistory As System.Windows.Forms.TabPage
+    Friend WithEvents chkShowPaths As System.Windows.Forms.CheckBox
+    Friend WithEvents lstTornados As System.Windows.Forms.CheckedListBox
+    Friend WithEvents tvwTornados As System.Windows.Forms.TreeView
+    Friend WithEvents btnStop As System.Windows.Forms.Button
+End Class
