@@ -25,10 +25,10 @@ Partial Public Class main
         MapPrefs.hndCounties = AxMap1.AddLayer(sfCounties, False)
         AxMap1.ShapeLayerFillTransparency(MapPrefs.hndCounties) = 0.2
 
-        AxMap1.ShapeLayerLineWidth(MapPrefs.hndWorld) = 1
+        AxMap1.set_ShapeLayerLineWidth(MapPrefs.hndWorld, 1)
         AxMap1.ShapeLayerDrawLine(MapPrefs.hndWorld) = True
-        AxMap1.ShapeLayerFillColor(MapPrefs.hndWorld) = 5
-        AxMap1.ShapeLayerLineColor(MapPrefs.hndWorld) = Convert.ToUInt32(RGB(255, 255, 255))
+        AxMap1.set_ShapeLayerFillColor(MapPrefs.hndWorld, 5)
+        AxMap1.set_ShapeLayerLineColor(MapPrefs.hndWorld, Convert.ToUInt32(RGB(255, 255, 255)))
 
         SetAllColors()
 
@@ -66,7 +66,7 @@ Partial Public Class main
                 dlat = sfCities.Shape(iLoop).Point(0).y
             End If
             AxMap1.AddLabel(MapPrefs.hndCities, strCity, CityLabelFontColor, dlng, dlat, tkHJustification.hjLeft)
-            AxMap1.ShapePointColor(MapPrefs.hndCities, iLoop) = Convert.ToUInt32(RGB(CityLabelFontBG, CityLabelFontBG, CityLabelFontBG))
+            AxMap1.set_ShapePointColor(MapPrefs.hndCities, iLoop, Convert.ToUInt32(RGB(CityLabelFontBG, CityLabelFontBG, CityLabelFontBG)))
         Next iLoop
 
     End Sub
@@ -128,7 +128,7 @@ Partial Public Class main
                 End If
                 If UserQ.ShowCountyPop Then
                     AxMap1.ShapeLineColor(MapPrefs.hndCounties, iLoop) = Convert.ToUInt32(RGB(arColor(0), arColor(1), arColor(2)))
-                    AxMap1.ShapeFillColor(MapPrefs.hndCounties, iLoop) = Convert.ToUInt32(RGB(arColor(0), arColor(1), arColor(2)))
+                    AxMap1.set_ShapeFillColor(MapPrefs.hndCounties, iLoop, Convert.ToUInt32(RGB(arColor(0), arColor(1), arColor(2))))
                 End If
             Next iLoop
         Else
@@ -136,7 +136,7 @@ Partial Public Class main
             ' replaces any earlier shading.
             For iLoop As Integer = 0 To sfCounties.NumShapes - 1
                 AxMap1.ShapeLineColor(MapPrefs.hndCounties, iLoop) = Convert.ToUInt32(RGB(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2)))
-                AxMap1.ShapeFillColor(MapPrefs.hndCounties, iLoop) = Convert.ToUInt32(RGB(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2)))
+                AxMap1.set_ShapeFillColor(MapPrefs.hndCounties, iLoop, Convert.ToUInt32(RGB(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2))))
             Next iLoop
         End If
 

@@ -365,16 +365,16 @@ Partial Public Class main
     Private Sub chkCounties_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCounties.Click
         ' Toggles from the layer's current visibility, not from the checkbox state, so the two can
         ' drift apart if the layer is changed elsewhere.
-        If AxMap1.get_LayerVisible(MapPrefs.hndCounties(0)) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndCounties(0), False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndCounties(0), True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndCounties) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndCounties, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndCounties, True)
         End If
     End Sub
 
     Private Sub chkCities_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCities.Click
-        If AxMap1.get_LayerVisible(MapPrefs.hndCities(0)) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndCities(0), False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndCities(0), True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndCities) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndCities, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndCities, True)
         End If
     End Sub
 
@@ -383,23 +383,23 @@ Partial Public Class main
     End Sub
 
     Private Sub chkRivers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRivers.Click
-        If AxMap1.get_LayerVisible(MapPrefs.hndRivers(0)) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndRivers(0), False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndRivers(0), True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndRivers) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndRivers, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndRivers, True)
         End If
     End Sub
 
     Private Sub chkRoads_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRoads.Click
-        If AxMap1.get_LayerVisible(MapPrefs.hndroads(0)) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndroads(0), False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndroads(0), True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndroads) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndroads, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndroads, True)
         End If
     End Sub
 
     Private Sub chkLakes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLakes.Click
-        If AxMap1.get_LayerVisible(MapPrefs.hndLakes(0)) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndLakes(0), False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndLakes(0), True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndLakes) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndLakes, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndLakes, True)
         End If
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class main
         clrColor = getColor(btnLakesColor.BackColor)
         ' The colour array is written before SetAllColors runs, because the arrays, not the button
         ' colours, are what init builds the buttons from.
-        GetRGB(clrColor, MapLakeColor)
+        GetRGB(clrColor, MapPrefs.MapLakeColor)
         btnLakesColor.BackColor = clrColor
         SetAllColors()
     End Sub
@@ -29,13 +29,13 @@ Partial Public Class main
         Dim clrColor As Color
         clrColor = getColor(btnMapColor.BackColor)
         ' Same order as the lake colour, so the map is redrawn with the new value.
-        GetRGB(clrColor, MapColor)
+        GetRGB(clrColor, MapPrefs.MapColor)
         btnMapColor.BackColor = clrColor
         SetAllColors()
     End Sub
 
     Private Sub chkShowPaths_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ShowTornadoPaths = chkShowPaths.Checked
+        MapPrefs.ShowTornadoPaths = chkShowPaths.Checked
     End Sub
 
 
@@ -49,38 +49,38 @@ Partial Public Class main
         TreeView1.Nodes(0).Checked = True
         ' Each colour array holds red, green and blue at 0, 1 and 2. Each value must be 0 to 255
         ' or FromArgb throws.
-        btnColorCities.BackColor = Color.FromArgb(MapCityColor(0), MapCityColor(1), MapCityColor(2))
-        btnCountiesColor.BackColor = Color.FromArgb(MapCountyColor(0), MapCountyColor(1), MapCountyColor(2))
-        btnMapColor.BackColor = Color.FromArgb(MapColor(0), MapColor(1), MapColor(2))
-        btnRiversColor.BackColor = Color.FromArgb(MapRiverColor(0), MapRiverColor(1), MapRiverColor(2))
-        btnLakesColor.BackColor = Color.FromArgb(MapLakeColor(0), MapLakeColor(1), MapLakeColor(2))
-        btnRoadsColor.BackColor = Color.FromArgb(MapRoadColor(0), MapRoadColor(1), MapRoadColor(2))
+        btnColorCities.BackColor = Color.FromArgb(MapPrefs.MapCityColor(0), MapPrefs.MapCityColor(1), MapPrefs.MapCityColor(2))
+        btnCountiesColor.BackColor = Color.FromArgb(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2))
+        btnMapColor.BackColor = Color.FromArgb(MapPrefs.MapColor(0), MapPrefs.MapColor(1), MapPrefs.MapColor(2))
+        btnRiversColor.BackColor = Color.FromArgb(MapPrefs.MapRiverColor(0), MapPrefs.MapRiverColor(1), MapPrefs.MapRiverColor(2))
+        btnLakesColor.BackColor = Color.FromArgb(MapPrefs.MapLakeColor(0), MapPrefs.MapLakeColor(1), MapPrefs.MapLakeColor(2))
+        btnRoadsColor.BackColor = Color.FromArgb(MapPrefs.MapRoadColor(0), MapPrefs.MapRoadColor(1), MapPrefs.MapRoadColor(2))
 
-        chkF0.BackColor = Color.FromArgb(F0Color(0), F0Color(1), F0Color(2))
-        chkF1.BackColor = Color.FromArgb(F1Color(0), F1Color(1), F1Color(2))
-        chkF2.BackColor = Color.FromArgb(F2Color(0), F2Color(1), F2Color(2))
-        chkF3.BackColor = Color.FromArgb(F3Color(0), F3Color(1), F3Color(2))
-        chkF4.BackColor = Color.FromArgb(F4Color(0), F4Color(1), F4Color(2))
-        chkF5.BackColor = Color.FromArgb(F5Color(0), F5Color(1), F5Color(2))
+        chkF0.BackColor = Color.FromArgb(MapPrefs.F0Color(0), MapPrefs.F0Color(1), MapPrefs.F0Color(2))
+        chkF1.BackColor = Color.FromArgb(MapPrefs.F1Color(0), MapPrefs.F1Color(1), MapPrefs.F1Color(2))
+        chkF2.BackColor = Color.FromArgb(MapPrefs.F2Color(0), MapPrefs.F2Color(1), MapPrefs.F2Color(2))
+        chkF3.BackColor = Color.FromArgb(MapPrefs.F3Color(0), MapPrefs.F3Color(1), MapPrefs.F3Color(2))
+        chkF4.BackColor = Color.FromArgb(MapPrefs.F4Color(0), MapPrefs.F4Color(1), MapPrefs.F4Color(2))
+        chkF5.BackColor = Color.FromArgb(MapPrefs.F5Color(0), MapPrefs.F5Color(1), MapPrefs.F5Color(2))
 
-        btnMonth0.BackColor = Color.FromArgb(Month0Color(0), Month0Color(1), Month0Color(2))
-        btnMonth1.BackColor = Color.FromArgb(Month1Color(0), Month1Color(1), Month1Color(2))
-        btnMonth2.BackColor = Color.FromArgb(Month2Color(0), Month2Color(1), Month2Color(2))
-        btnMonth3.BackColor = Color.FromArgb(Month3Color(0), Month3Color(1), Month3Color(2))
-        btnMonth4.BackColor = Color.FromArgb(Month4Color(0), Month4Color(1), Month4Color(2))
-        btnMonth5.BackColor = Color.FromArgb(Month5Color(0), Month5Color(1), Month5Color(2))
-        btnMonth6.BackColor = Color.FromArgb(Month6Color(0), Month6Color(1), Month6Color(2))
-        btnMonth7.BackColor = Color.FromArgb(Month7Color(0), Month7Color(1), Month7Color(2))
-        btnMonth8.BackColor = Color.FromArgb(Month8Color(0), Month8Color(1), Month8Color(2))
-        btnMonth9.BackColor = Color.FromArgb(Month9Color(0), Month9Color(1), Month9Color(2))
-        btnMonth10.BackColor = Color.FromArgb(Month10Color(0), Month10Color(1), Month10Color(2))
-        btnMonth11.BackColor = Color.FromArgb(Month11Color(0), Month11Color(1), Month11Color(2))
+        btnMonth0.BackColor = Color.FromArgb(MapPrefs.Month0Color(0), MapPrefs.Month0Color(1), MapPrefs.Month0Color(2))
+        btnMonth1.BackColor = Color.FromArgb(MapPrefs.Month1Color(0), MapPrefs.Month1Color(1), MapPrefs.Month1Color(2))
+        btnMonth2.BackColor = Color.FromArgb(MapPrefs.Month2Color(0), MapPrefs.Month2Color(1), MapPrefs.Month2Color(2))
+        btnMonth3.BackColor = Color.FromArgb(MapPrefs.Month3Color(0), MapPrefs.Month3Color(1), MapPrefs.Month3Color(2))
+        btnMonth4.BackColor = Color.FromArgb(MapPrefs.Month4Color(0), MapPrefs.Month4Color(1), MapPrefs.Month4Color(2))
+        btnMonth5.BackColor = Color.FromArgb(MapPrefs.Month5Color(0), MapPrefs.Month5Color(1), MapPrefs.Month5Color(2))
+        btnMonth6.BackColor = Color.FromArgb(MapPrefs.Month6Color(0), MapPrefs.Month6Color(1), MapPrefs.Month6Color(2))
+        btnMonth7.BackColor = Color.FromArgb(MapPrefs.Month7Color(0), MapPrefs.Month7Color(1), MapPrefs.Month7Color(2))
+        btnMonth8.BackColor = Color.FromArgb(MapPrefs.Month8Color(0), MapPrefs.Month8Color(1), MapPrefs.Month8Color(2))
+        btnMonth9.BackColor = Color.FromArgb(MapPrefs.Month9Color(0), MapPrefs.Month9Color(1), MapPrefs.Month9Color(2))
+        btnMonth10.BackColor = Color.FromArgb(MapPrefs.Month10Color(0), MapPrefs.Month10Color(1), MapPrefs.Month10Color(2))
+        btnMonth11.BackColor = Color.FromArgb(MapPrefs.Month11Color(0), MapPrefs.Month11Color(1), MapPrefs.Month11Color(2))
 
         ' The county-names box shares the county layer colour.
-        chkCountyNames.BackColor = Color.FromArgb(MapCountyColor(0), MapCountyColor(1), MapCountyColor(2))
+        chkCountyNames.BackColor = Color.FromArgb(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2))
 
 
-        TrackBar3.Value = animRate 'sets control to default map animation speed
+        TrackBar3.Value = MapPrefs.animRate 'sets control to default map animation speed
         grpTornadoDesc.Visible = False
         ' StateNamesList must hold entries up to index 53.
         For su = 1 To 53
@@ -120,12 +120,12 @@ Partial Public Class main
     End Sub
 
     Private Sub chkTornado_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTornado.CheckedChanged
-        ShowTornado = chkTornado.Checked
+        MapPrefs.ShowTornado = chkTornado.Checked
     End Sub
 
 
     Private Sub chkDamage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDamage.CheckedChanged
-        showDamage = chkDamage.Checked
+        MapPrefs.showDamage = chkDamage.Checked
     End Sub
 
     Private Sub TornadHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TornadHistory.Click
@@ -156,7 +156,7 @@ Partial Public Class main
     End Sub
 
     Private Sub chkShowPaths_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowPaths.CheckedChanged
-        ShowTornadoPaths = chkShowPaths.Checked
+        MapPrefs.ShowTornadoPaths = chkShowPaths.Checked
     End Sub
 
     Private Sub chkCityNames_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCityNames.CheckedChanged
@@ -279,7 +279,7 @@ Partial Public Class main
             SetCityLabels()
         Else
             ' Only city labels are removed, and the redraw makes the change visible.
-            AxMap1.ClearLabels(hndCities)
+            AxMap1.ClearLabels(MapPrefs.hndCities)
             AxMap1.Redraw()
         End If
 
@@ -350,11 +350,11 @@ Partial Public Class main
 
 
     Private Sub chkInjury_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInjury.CheckedChanged
-        ShowInjury = chkInjury.Checked
+        MapPrefs.ShowInjury = chkInjury.Checked
     End Sub
 
     Private Sub chkDeath_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDeath.CheckedChanged
-        ShowDeath = chkDeath.Checked
+        MapPrefs.ShowDeath = chkDeath.Checked
     End Sub
 
 
@@ -415,12 +415,12 @@ Partial Public Class main
 
         Dim ch, j As Integer
         lblCityPop.Text = "(" & trkCityThreashold.Value & ")"
-        CityIntensity = trkCityThreashold.Value
+        MapPrefs.CityIntensity = trkCityThreashold.Value
         For i As Integer = 0 To sfCities.NumShapes - 1
             ' Column 8 is divided by the slider value and rounded to an Integer. The grey level is
             ' set to 255 above 255, kept from 51 to 255, and set to 10 at 50 or below. For
             ' example, with a slider at 100, 30000 gives 255, 12000 gives 120 and 3000 gives 10.
-            ch = sfCities.CellValue(8, i) / CityIntensity
+            ch = sfCities.CellValue(8, i) / MapPrefs.CityIntensity
             If ch > 255 Then
                 j = 255
             ElseIf ch > 50 Then
@@ -429,7 +429,7 @@ Partial Public Class main
             End If
             ' RGB of equal parts gives a grey. j is never negative here, so the UInt32 conversion
             ' cannot fail.
-            AxMap1.set_ShapePointColor(hndCities, i, Convert.ToUInt32(RGB(j, j, j)))
+            AxMap1.set_ShapePointColor(MapPrefs.hndCities, i, Convert.ToUInt32(RGB(j, j, j)))
         Next
     End Sub
 
@@ -442,7 +442,7 @@ Partial Public Class main
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        AxMap1.ClearLabels(hndCities)
+        AxMap1.ClearLabels(MapPrefs.hndCities)
         ' Old labels are cleared first so that labels are not drawn twice. Setting the check keeps
         ' the box in step with the map.
         SetCityLabels()
@@ -457,61 +457,61 @@ Partial Public Class main
         ' ShowForces is indexed by F-scale 0 to 5. An unchecked box takes the tab colour, so only
         ' included intensities show their colour.
         If chkF0.Checked = True Then
-            chkF0.BackColor = Color.FromArgb(F0Color(0), F0Color(1), F0Color(2))
-            ShowForces(0) = True
+            chkF0.BackColor = Color.FromArgb(MapPrefs.F0Color(0), MapPrefs.F0Color(1), MapPrefs.F0Color(2))
+            MapPrefs.ShowForces(0) = True
         Else
             chkF0.BackColor = TabPage1.BackColor
-            ShowForces(0) = False
+            MapPrefs.ShowForces(0) = False
         End If
     End Sub
 
     Private Sub chkF1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF1.CheckedChanged
         If chkF1.Checked = True Then
-            chkF1.BackColor = Color.FromArgb(F1Color(0), F1Color(1), F1Color(2))
-            ShowForces(1) = True
+            chkF1.BackColor = Color.FromArgb(MapPrefs.F1Color(0), MapPrefs.F1Color(1), MapPrefs.F1Color(2))
+            MapPrefs.ShowForces(1) = True
         Else
             chkF1.BackColor = TabPage1.BackColor
-            ShowForces(1) = False
+            MapPrefs.ShowForces(1) = False
         End If
     End Sub
 
     Private Sub chkF2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF2.CheckedChanged
         If chkF2.Checked = True Then
-            chkF2.BackColor = Color.FromArgb(F2Color(0), F2Color(1), F2Color(2))
-            ShowForces(2) = True
+            chkF2.BackColor = Color.FromArgb(MapPrefs.F2Color(0), MapPrefs.F2Color(1), MapPrefs.F2Color(2))
+            MapPrefs.ShowForces(2) = True
         Else
             chkF2.BackColor = TabPage1.BackColor
-            ShowForces(2) = False
+            MapPrefs.ShowForces(2) = False
         End If
     End Sub
 
     Private Sub chkF3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF3.CheckedChanged
         If chkF3.Checked = True Then
-            chkF3.BackColor = Color.FromArgb(F3Color(0), F3Color(1), F3Color(2))
-            ShowForces(3) = True
+            chkF3.BackColor = Color.FromArgb(MapPrefs.F3Color(0), MapPrefs.F3Color(1), MapPrefs.F3Color(2))
+            MapPrefs.ShowForces(3) = True
         Else
             chkF3.BackColor = TabPage1.BackColor
-            ShowForces(3) = False
+            MapPrefs.ShowForces(3) = False
         End If
     End Sub
 
     Private Sub chkF4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF4.CheckedChanged
         If chkF4.Checked = True Then
-            chkF4.BackColor = Color.FromArgb(F4Color(0), F4Color(1), F4Color(2))
-            ShowForces(4) = True
+            chkF4.BackColor = Color.FromArgb(MapPrefs.F4Color(0), MapPrefs.F4Color(1), MapPrefs.F4Color(2))
+            MapPrefs.ShowForces(4) = True
         Else
             chkF4.BackColor = TabPage1.BackColor
-            ShowForces(4) = False
+            MapPrefs.ShowForces(4) = False
         End If
     End Sub
 
     Private Sub chkF5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkF5.CheckedChanged
         If chkF5.Checked = True Then
-            chkF5.BackColor = Color.FromArgb(F5Color(0), F5Color(1), F5Color(2))
-            ShowForces(5) = True
+            chkF5.BackColor = Color.FromArgb(MapPrefs.F5Color(0), MapPrefs.F5Color(1), MapPrefs.F5Color(2))
+            MapPrefs.ShowForces(5) = True
         Else
             chkF5.BackColor = TabPage1.BackColor
-            ShowForces(5) = False
+            MapPrefs.ShowForces(5) = False
         End If
 
     End Sub
@@ -542,7 +542,7 @@ Partial Public Class main
         If chkCountyNames.Checked Then
             SetCountyNames()
         Else
-            AxMap1.ClearLabels(hndCounties)
+            AxMap1.ClearLabels(MapPrefs.hndCounties)
             AxMap1.Redraw()
         End If
     End Sub
@@ -551,7 +551,7 @@ Partial Public Class main
         UserQ.ShowCountyPop = chkCountyPop.Checked
         If chkCountyNames.Checked Then
             SetCountyPop()
-            chkCountyNames.BackColor = Color.FromArgb(MapCountyColor(0), MapCountyColor(1), MapCountyColor(2))
+            chkCountyNames.BackColor = Color.FromArgb(MapPrefs.MapCountyColor(0), MapPrefs.MapCountyColor(1), MapPrefs.MapCountyColor(2))
         Else
             SetCountyPop()
             chkCountyPop.BackColor = TabPage1.BackColor
@@ -562,19 +562,19 @@ Partial Public Class main
     Private Sub trkCountyThreashold_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkCountyThreashold.Scroll
         Dim ch, j As Integer
         lblCountyPop.Text = "(" & trkCountyThreashold.Value & ")"
-        CountyIntensity = trkCountyThreashold.Value
+        MapPrefs.CountyIntensity = trkCountyThreashold.Value
         SetCountyPop()
     End Sub
 
     Private Sub TrackBar1_Scroll_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
         Me.lblFatals.Text = "(/" & Me.TrackBar1.Value & ")"
-        DeathIntensity = Me.TrackBar1.Value
+        MapPrefs.DeathIntensity = Me.TrackBar1.Value
 
     End Sub
 
     Private Sub TrackBar2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar2.Scroll
         Me.lblInjuries.Text = "(/" & Me.TrackBar2.Value & ")"
-        InjuryIntensity = Me.TrackBar2.Value
+        MapPrefs.InjuryIntensity = Me.TrackBar2.Value
 
     End Sub
 
@@ -582,7 +582,7 @@ Partial Public Class main
         ' Earlier drawings are cleared first so that the previous selection does not stay on the
         ' map.
         AxMap1.ClearDrawings()
-        showTornadosSelected(ShowTornadoPaths)
+        showTornadosSelected(MapPrefs.ShowTornadoPaths)
 
     End Sub
 End Class

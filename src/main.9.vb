@@ -16,7 +16,7 @@ Partial Public Class main
         g1 = Me.AxMap1.CreateGraphics()
         ' The capture copies the control's on-screen pixels, so any window covering the map when
         ' the button is pressed ends up in the image.
-        Dim MyImage As Image = New Bitmap(Me.AxMap1.ClientRectangle.Width, Me.AxMap1.ClientRectangle.Height, g1)
+        Dim MyImage As System.Drawing.Image = New Bitmap(Me.AxMap1.ClientRectangle.Width, Me.AxMap1.ClientRectangle.Height, g1)
 
         Dim g As Graphics = Graphics.FromImage(MyImage)
 
