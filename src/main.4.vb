@@ -378,9 +378,9 @@ Partial Public Class main
                         Dim x2(3) As Double
                         Dim y2(3) As Double
 
-                        x2(0) = dLon * 1
-                        x2(1) = (dLon * 1) + 0.1
-                        x2(2) = (dLon * 1) - 0.1
+                        x2(0) = dLon * -1
+                        x2(1) = (dLon * -1) + 0.1
+                        x2(2) = (dLon * -1) - 0.1
                         y2(0) = dLat
                         y2(1) = dLat + 0.1
                         y2(2) = dLat - 0.1
@@ -425,7 +425,7 @@ Partial Public Class main
     End Function
     ''' <summary>
     ''' Each call creates fresh drawing layers for this pass, sets the colors, resets the totals,
-    ''' and draws maxrows rows starting at intRow.
+    ''' and draws the rows from intRow to maxrows, the last row index.
     ''' </summary>
     Private Sub showTornadosSelected(ByVal bWholepath As Boolean)
         lstTornados.Items.Clear()
@@ -466,8 +466,8 @@ Partial Public Class main
         UserQ.SumInjuries = 0
         UserQ.SumDeaths = 0
         UserQ.SumDamage = 0
-        ' Runs maxrows times, and each call reads one row and advances intRow.
-        For i As Integer = 1 To maxrows
+        ' Runs once per row, and each call reads one row and advances intRow.
+        For i As Integer = 0 To maxrows
 
             showTornado()
 

@@ -44,14 +44,14 @@ Partial Public Class main
                 oTornado.NumberOfStates = CInt(LineValues(11))
                 oTornado.StateTor = CInt(LineValues(12))
                 oTornado.SegmentNumber = CInt(LineValues(13))
-                oTornado.StLat = CInt(CDbl(LineValues(14)))
-                oTornado.StLon = CInt(CDbl(LineValues(15)))
-                oTornado.SpLat = CInt(CDbl(LineValues(16)))
-                oTornado.SpLon = CInt(CDbl(LineValues(17)))
+                oTornado.StLat = CDbl(LineValues(14))
+                oTornado.StLon = CDbl(LineValues(15))
+                oTornado.SpLat = CDbl(LineValues(16))
+                oTornado.SpLon = CDbl(LineValues(17))
                 oTornado.Length = CInt(LineValues(18))
                 oTornado.Ongd = CInt(LineValues(19))
-                oTornado.PathArea = CInt(CDbl(LineValues(20)))
-                oTornado.FArea = CInt(CDbl(LineValues(21)))
+                oTornado.PathArea = CDbl(LineValues(20))
+                oTornado.FArea = CDbl(LineValues(21))
                 oTornado.Rotation = CInt(LineValues(22))
                 oTornado.Width = CInt(LineValues(23))
                 oTornado.Fatalities = CInt(LineValues(24))
@@ -73,7 +73,6 @@ Partial Public Class main
 
             Catch
                 'Somthing is wrong with the data, so jsut skip it...
-                oTornadoList.Add(oTornado)
                 oTornado = New TornadoInstance
             End Try
 

@@ -320,17 +320,16 @@ Partial Public Class main
         UserQ.SumInjuries = 0
         UserQ.SumDeaths = 0
         UserQ.SumDamage = 0
-        If direction = 0 Then
-            intRow = intRow + 1
-        Else
-            intRow = intRow - 1
+        ' showTornado shows row intRow and moves intRow on to the next one, so a step back passes
+        ' over the row just shown.
+        If direction <> 0 Then
+            intRow = intRow - 2
         End If
 
-        ' Only rows 1 to maxrows - 1 are drawn. Stepping onto 0 or maxrows clears the drawings and
-        ' resets intRow to 0, so the next forward step starts again at row 1. Example: with
-        ' maxrows = 10 and intRow = 9, a forward step reaches 10, clears the map and leaves intRow
-        ' at 0.
-        If intRow < maxrows And intRow > 0 Then
+        ' Rows 0 to maxrows are drawn. Stepping past either end clears the drawings and resets
+        ' intRow to 0, so the next forward step starts again at row 0. Example: with maxrows = 10,
+        ' a forward step after row 10 clears the map and leaves intRow at 0.
+        If intRow <= maxrows And intRow >= 0 Then
             showTornado()
             txtTornadoTotal.Text = UserQ.SumTornados
             txtDamage.Text = UserQ.SumDamage
@@ -383,10 +382,10 @@ Partial Public Class main
         farea = ds.Tables("Tornado").Rows(intTourCounter).Item("FArea")
         width = ds.Tables("Tornado").Rows(intTourCounter).Item("Width")
         width = ds.Tables("Tornado").Rows(intTourCounter).Item("Length")
-        ' Longitude is negated the same way as in the point layer, then projected to pixel
-        ' coordinates that SetMapCenter uses.
+        ' Longitude is negated the same way as in the point layer, and the map is centred on
+        ' that map position.
         AxMap1.ProjToPixel((lon * -1), lat, pixelx, pixely)
-        SetMapCenter(pixelx, pixely)
+        SetMapCenter((lon * -1), lat)
 
 
     End Sub

@@ -224,14 +224,11 @@ Partial Public Class main
             ' values bind to the ? marks in the order added, so StLat must be added before StLon.
             MyCommand.SelectCommand.Parameters.AddWithValue("StLat", oT.StLat)
             MyCommand.SelectCommand.Parameters.AddWithValue("StLon", oT.StLon)
+            MyCommand.Fill(ds, "Tornado")
             ' Count is the number of entries in oTornadoList, and that is the figure the message
             ' below reports.
             Count += 1
         Next
-
-        ' Fill runs the select command of the adapter assigned last; for an empty oTornadoList
-        ' that is the "Select * from Tornado" adapter.
-        MyCommand.Fill(ds, "Tornado")
 
         MyCommand.Dispose()
 
@@ -298,11 +295,11 @@ Partial Public Class main
     End Sub
 
     ''' <summary>
-    ''' This handler uses Click, not CheckedChanged, so setting chkWidth.Checked in code, as
-    ''' WidestToolStripMenuItem_Click does, leaves MapPrefs.ShowWidth unchanged. chkLength_Click
-    ''' works the same way for MapPrefs.showLength.
+    ''' This handler follows CheckedChanged, so setting chkWidth.Checked in code, as
+    ''' WidestToolStripMenuItem_Click does, sets MapPrefs.ShowWidth too. chkLength_Click works the
+    ''' same way for MapPrefs.showLength.
     ''' </summary>
-    Private Sub chkWidth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.Click
+    Private Sub chkWidth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.CheckedChanged
         MapPrefs.ShowWidth = Me.chkWidth.Checked
 
     End Sub
@@ -330,7 +327,7 @@ Partial Public Class main
 
     End Sub
 
-    Private Sub chkLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLength.Click
+    Private Sub chkLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLength.CheckedChanged
         MapPrefs.showLength = chkLength.Checked
 
     End Sub

@@ -45,6 +45,106 @@ Friend Module Window
     End Sub
 
     ''' <summary>
+    ''' Runs action; each modal window it opens is answered by the next of answers, and each
+    ''' message box is read and closed. Gives the texts of the message boxes.
+    ''' </summary>
+    Public Function Modal(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim pending As New Queue(Of Action(Of Form))(answers)
+        Dim answered As New List(Of Form)
+        Dim watch As New Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
+                                           answered.Add(f)
+                                           If f.GetType().Name = "MessageBoxForm" Then
+                                               texts.Add(CStr(Field(f, "msgbox_text")))
+                                               f.Close()
+                                           Else
+                                               pending.Dequeue()(f)
+                                           End If
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+        Try
+            action()
+            Application.DoEvents()
+        Finally
+            watch.Dispose()
+        End Try
+        Return texts
+    End Function
+
+    ''' <summary>
+    ''' Types the file name into a file dialog and presses its Open or Save button.
+    ''' </summary>
+    Public Function ChooseFile(ByVal fileName As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim dialog As Object = Field(f, "owner")
+                   CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = fileName
+                   CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Picks the colour in a colour dialog and presses OK.
+    ''' </summary>
+    Public Function ChooseColor(ByVal picked As Color) As Action(Of Form)
+        Return Sub(f)
+                   Dim dialog As ColorDialog = CType(Field(f, "owner"), ColorDialog)
+                   dialog.Color = picked
+                   CType(Field(dialog, "okButton"), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' A private field of Mono's dialogs, looked up through the base types.
+    ''' </summary>
+    Private Function Field(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = target.GetType()
+        Do Until t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
+    End Function
+
+    ''' <summary>
+    ''' Types the years into the From and To boxes and presses "1. Retrieve Data".
+    ''' </summary>
+    Public Sub Retrieve(ByVal frm As map_app.main, ByVal fromYear As Integer, ByVal toYear As Integer)
+        frm.txtStartYear.Text = CStr(fromYear)
+        frm.txtEndYear.Text = CStr(toYear)
+        frm.btnGetFile.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Whether the map shows the colour (red, green, blue) within 15 pixels of a map position.
+    ''' </summary>
+    Public Function ShowsNear(ByVal frm As map_app.main, ByVal x As Double, ByVal y As Double, ByVal r As Integer, ByVal g As Integer, ByVal b As Integer) As Boolean
+        Dim px, py As Double
+        frm.AxMap1.ProjToPixel(x, y, px, py)
+        Using bmp As Bitmap = MapPicture(frm)
+            For i As Integer = Math.Max(0, CInt(px) - 15) To Math.Min(bmp.Width - 1, CInt(px) + 15)
+                For j As Integer = Math.Max(0, CInt(py) - 15) To Math.Min(bmp.Height - 1, CInt(py) + 15)
+                    If bmp.GetPixel(i, j).ToArgb() = Color.FromArgb(r, g, b).ToArgb() Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The centre of the map's view.
+    ''' </summary>
+    Public Function Centre(ByVal frm As map_app.main) As PointF
+        Dim ext As MapWinGIS.Extents = frm.AxMap1.Extents
+        Return New PointF(CSng((ext.xMin + ext.xMax) / 2), CSng((ext.yMin + ext.yMax) / 2))
+    End Function
+
+    ''' <summary>
     ''' The map as it is painted now.
     ''' </summary>
     Public Function MapPicture(ByVal frm As map_app.main) As Bitmap

@@ -1,0 +1,44 @@
+''' <summary>
+''' The animation and the tour over the rows of the last retrieve.
+''' </summary>
+Public Class AnimationTests
+
+    <Fact>
+    Public Sub J5_PlayStepsForwardFromTheFirstRowAndBack()
+        Using frm = Window.Open()
+            Window.Retrieve(frm, 1999, 2003)
+            frm.TrackBar3.Value = 10000
+            Window.Raise(frm.TrackBar3, "OnScroll")
+            Assert.Equal(10000, frm.anim_timer.Interval)
+
+            frm.Button1.PerformClick()
+            Assert.True(frm.anim_timer.Enabled)
+            Window.Raise(frm.anim_timer, "OnTick")
+            Assert.StartsWith("Location: 35.05,97.9", frm.txtCurrentTornado.Text)
+            Window.Raise(frm.anim_timer, "OnTick")
+            Assert.StartsWith("Location: 35.95,97.6", frm.txtCurrentTornado.Text)
+            Assert.Equal(2, frm.lstTornados.Items.Count)
+
+            frm.btnReverse.PerformClick()
+            Window.Raise(frm.anim_timer, "OnTick")
+            Assert.StartsWith("Location: 35.05,97.9", frm.txtCurrentTornado.Text)
+
+            frm.btnStop.PerformClick()
+            Assert.False(frm.anim_timer.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J6_TourCentresTheMapOnTheTornado()
+        Using frm = Window.Open()
+            Window.Retrieve(frm, 1999, 1999)
+            frm.TabControl1.SelectedTab = frm.TornadHistory
+            frm.Button10.PerformClick()
+            Window.Raise(frm.chunkTimer, "OnTick")
+            Assert.Equal(New PointF(-97.9F, 35.05F), Window.Centre(frm))
+            frm.Button10.PerformClick()
+            Assert.False(frm.chunkTimer.Enabled)
+        End Using
+    End Sub
+
+End Class
