@@ -95,6 +95,7 @@ Public Class clsTarget
 		With m_circles(m_count)
 			.Center = prjLocation
 			.Radius = Radius
+			.RadiusUnits = RadiusUnits
 			.LineColor = LineColor
 			.FillColor = FillColor
 			.Visible = True

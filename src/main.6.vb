@@ -279,7 +279,7 @@ Partial Public Class main
             temp = shp.EditCellValue(dayOrd, cellIndex, oTorcol.Day)
             temp = shp.EditCellValue(tornadoDateOrd, cellIndex, oTorcol.TornadoDate)
             temp = shp.EditCellValue(timeOrd, cellIndex, oTorcol.Time)
-            temp = shp.EditCellValue(zoneOrd, cellIndex, oTorcol.Year)
+            temp = shp.EditCellValue(zoneOrd, cellIndex, oTorcol.Zone)
             temp = shp.EditCellValue(torCountOrd, cellIndex, oTorcol.TorCount)
             temp = shp.EditCellValue(torTypeOrd, cellIndex, oTorcol.TorType)
             temp = shp.EditCellValue(remarksOrd, cellIndex, oTorcol.Remarks)

@@ -162,14 +162,7 @@ Public Class QueryTests
             frm.ToolStripButton1.PerformClick()
             frm.ctrlStartYear.Value = 1999
             frm.ctrlEndYear.Value = 2003
-            Dim x1, y1, x2, y2 As Double
-            frm.AxMap1.ProjToPixel(-99.2, 36.2, x1, y1)
-            frm.AxMap1.ProjToPixel(-95.8, 33.7, x2, y2)
-            Dim messages = Window.Modal(Sub()
-                                            Window.Raise(frm.AxMap1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(x1), CInt(y1), 0))
-                                            Window.Raise(frm.AxMap1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, CInt(x2), CInt(y2), 0))
-                                            Window.Raise(frm.AxMap1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, CInt(x2), CInt(y2), 0))
-                                        End Sub)
+            Dim messages = Window.Modal(Sub() Window.Drag(frm, -99.2, 36.2, -95.8, 33.7))
             Assert.Equal(4, messages.Count)
             Assert.Contains("Date: 5/3/1999", messages(0))
             Assert.Contains("Force: 5", messages(0))
@@ -179,9 +172,7 @@ Public Class QueryTests
     <Fact>
     Public Sub J18_ImportReadsTheRecordsSkipsABadLineAndInsertsEach()
         Using frm = Window.Open()
-            Dim csv As String = Path.Combine(Window.DriveC, "storms.csv")
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "storms.csv"), csv)
-            Dim messages = Window.Modal(Sub() frm.ImportDataToolStripMenuItem.PerformClick(), Window.ChooseFile(csv))
+            Dim messages = Window.Import(frm)
             Assert.Equal({"Select * from Tornado", "3 have been added to to your tornado file"}, messages)
             Assert.Equal(3, frm.oTornadoList.Count)
             Assert.Equal(35.47, frm.oTornadoList(1).StLat)

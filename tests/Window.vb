@@ -121,6 +121,27 @@ Friend Module Window
     End Sub
 
     ''' <summary>
+    ''' Presses the mouse on the map at one map position and lets it go at another.
+    ''' </summary>
+    Public Sub Drag(ByVal frm As map_app.main, ByVal fromX As Double, ByVal fromY As Double, ByVal toX As Double, ByVal toY As Double)
+        Dim x1, y1, x2, y2 As Double
+        frm.AxMap1.ProjToPixel(fromX, fromY, x1, y1)
+        frm.AxMap1.ProjToPixel(toX, toY, x2, y2)
+        Raise(frm.AxMap1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(x1), CInt(y1), 0))
+        Raise(frm.AxMap1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, CInt(x2), CInt(y2), 0))
+        Raise(frm.AxMap1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, CInt(x2), CInt(y2), 0))
+    End Sub
+
+    ''' <summary>
+    ''' Imports tests/data/storms.csv through File, "Import data"; gives the messages shown.
+    ''' </summary>
+    Public Function Import(ByVal frm As map_app.main) As List(Of String)
+        Dim csv As String = Path.Combine(DriveC, "storms.csv")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "storms.csv"), csv)
+        Return Modal(Sub() frm.ImportDataToolStripMenuItem.PerformClick(), ChooseFile(csv))
+    End Function
+
+    ''' <summary>
     ''' Whether the map shows the colour (red, green, blue) within 15 pixels of a map position.
     ''' </summary>
     Public Function ShowsNear(ByVal frm As map_app.main, ByVal x As Double, ByVal y As Double, ByVal r As Integer, ByVal g As Integer, ByVal b As Integer) As Boolean
