@@ -134,20 +134,14 @@ Namespace AxMapWinGIS
             Invalidate()
         End Sub
 
-        Public Property ShapeLayerFillTransparency(ByVal LayerHandle As Integer) As Single
-            Get
-                Return m_Layers(LayerHandle).FillTransparency
-            End Get
+        Public WriteOnly Property ShapeLayerFillTransparency(ByVal LayerHandle As Integer) As Single
             Set(ByVal value As Single)
                 m_Layers(LayerHandle).FillTransparency = value
                 Invalidate()
             End Set
         End Property
 
-        Public Property ShapeLayerDrawLine(ByVal LayerHandle As Integer) As Boolean
-            Get
-                Return m_Layers(LayerHandle).DrawLine
-            End Get
+        Public WriteOnly Property ShapeLayerDrawLine(ByVal LayerHandle As Integer) As Boolean
             Set(ByVal value As Boolean)
                 m_Layers(LayerHandle).DrawLine = value
                 Invalidate()
@@ -200,12 +194,7 @@ Namespace AxMapWinGIS
             Invalidate()
         End Sub
 
-        Public Property ShapeLineColor(ByVal LayerHandle As Integer, ByVal Shape As Integer) As UInteger
-            Get
-                Dim c As UInteger
-                If m_Layers(LayerHandle).ShapeLine.TryGetValue(Shape, c) Then Return c
-                Return m_Layers(LayerHandle).LineColor
-            End Get
+        Public WriteOnly Property ShapeLineColor(ByVal LayerHandle As Integer, ByVal Shape As Integer) As UInteger
             Set(ByVal value As UInteger)
                 m_Layers(LayerHandle).ShapeLine(Shape) = value
                 Invalidate()
@@ -234,10 +223,7 @@ Namespace AxMapWinGIS
         ''' <summary>
         ''' With collision on, a label that would overlap one already painted is left out.
         ''' </summary>
-        Public Property UseLabelCollision(ByVal LayerHandle As Integer) As Boolean
-            Get
-                Return m_Layers(LayerHandle).LabelCollision
-            End Get
+        Public WriteOnly Property UseLabelCollision(ByVal LayerHandle As Integer) As Boolean
             Set(ByVal value As Boolean)
                 m_Layers(LayerHandle).LabelCollision = value
                 Invalidate()

@@ -8,7 +8,7 @@ Namespace MapWinGIS
         Friend Picture As Bitmap
         Friend Bounds As New Extents
 
-        Public Function Open(ByVal ImageFileName As String, Optional ByVal FileType As ImageType = ImageType.USE_FILE_EXTENSION, Optional ByVal InRam As Boolean = True, Optional ByVal cBack As Object = Nothing) As Boolean
+        Public Function Open(ByVal ImageFileName As String, Optional ByVal FileType As ImageType = ImageType.USE_FILE_EXTENSION) As Boolean
             Try
                 Picture = New Bitmap(DriveC.LocalPath(ImageFileName))
                 Bounds.SetBounds(0, 0, 0, Picture.Width, Picture.Height, 0)
