@@ -17,7 +17,10 @@ Friend Module Window
         Do Until Directory.Exists(Path.Combine(source, "data", "tornado"))
             source = Path.GetDirectoryName(source.TrimEnd(Path.DirectorySeparatorChar))
         Loop
-        DriveC = Path.Combine(Path.GetTempPath(), "twister-" & Guid.NewGuid().ToString("N"))
+        ' One fixed folder, made afresh for each window: Mono's file dialogs open in the folder
+        ' they were last used in.
+        DriveC = Path.Combine(Path.GetTempPath(), "twister-history-tests")
+        If Directory.Exists(DriveC) Then Directory.Delete(DriveC, True)
         CopyFolder(Path.Combine(source, "data"), DriveC)
         Environment.SetEnvironmentVariable("DRIVE_C", DriveC)
         Dim frm As New map_app.main
@@ -51,18 +54,21 @@ Friend Module Window
     Public Function Modal(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
         Dim texts As New List(Of String)
         Dim pending As New Queue(Of Action(Of Form))(answers)
-        Dim answered As New List(Of Form)
+        Dim answerOf As New Dictionary(Of Form, Action(Of Form))
         Dim watch As New Timer With {.Interval = 50}
+        ' A window is answered again on each tick until it has closed.
         AddHandler watch.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
-                                           answered.Add(f)
-                                           If f.GetType().Name = "MessageBoxForm" Then
-                                               texts.Add(CStr(Field(f, "msgbox_text")))
-                                               f.Close()
-                                           Else
-                                               pending.Dequeue()(f)
+                                       If f.Modal AndAlso f.Visible Then
+                                           If Not answerOf.ContainsKey(f) Then
+                                               If f.GetType().Name = "MessageBoxForm" Then
+                                                   texts.Add(CStr(Field(f, "msgbox_text")))
+                                                   answerOf(f) = Sub(box) box.Close()
+                                               Else
+                                                   answerOf(f) = pending.Dequeue()
+                                               End If
                                            End If
+                                           answerOf(f)(f)
                                            Exit For
                                        End If
                                    Next
