@@ -362,7 +362,7 @@ Partial Public Class main
                 End If
                 If MapPrefs.ShowFArea Then
 
-                    AxMap1.DrawCircleEx(MapPrefs.hndDrawTornado, dLon * -1, dLat, dFArea / UserQ.TornadoSizeFactor, tColor, False)
+                    AxMap1.DrawCircleEx(MapPrefs.hndDrawTornado, dLon * -1, dLat, dFArea / UserQ.TornadoSizeFactor, Convert.ToUInt32(RGB(MapPrefs.MapFAreaColor(0), MapPrefs.MapFAreaColor(1), MapPrefs.MapFAreaColor(2))), False)
                 End If
                 If MapPrefs.ShowInjury And iInjury > 0 Then
 
@@ -425,7 +425,7 @@ Partial Public Class main
     End Function
     ''' <summary>
     ''' Each call creates fresh drawing layers for this pass, sets the colors, resets the totals,
-    ''' and draws the rows from intRow to maxrows, the last row index.
+    ''' and draws every row, from row 0 to maxrows, the last row index.
     ''' </summary>
     Private Sub showTornadosSelected(ByVal bWholepath As Boolean)
         lstTornados.Items.Clear()
@@ -437,25 +437,25 @@ Partial Public Class main
         MapPrefs.hndDrawInjury = AxMap1.NewDrawing(tkDrawReferenceList.dlSpatiallyReferencedList)
         MapPrefs.hndDrawFatals = AxMap1.NewDrawing(tkDrawReferenceList.dlSpatiallyReferencedList)
         ' F0 takes intColors(26), down to F5 taking intColors(21). DateColorArray has 13 entries,
-        ' but months use only 0 to 11.
+        ' but months use only 0 to 11, which take the colours of the month buttons.
         fColorArray(0) = Lookup.intColors(26)
         fColorArray(1) = Lookup.intColors(25)
         fColorArray(2) = Lookup.intColors(24)
         fColorArray(3) = Lookup.intColors(23)
         fColorArray(4) = Lookup.intColors(22)
         fColorArray(5) = Lookup.intColors(21)
-        DateColorArray(0) = Lookup.intColors(4)
-        DateColorArray(1) = Lookup.intColors(2)
-        DateColorArray(2) = Lookup.intColors(13)
-        DateColorArray(3) = Lookup.intColors(3)
-        DateColorArray(4) = Lookup.intColors(11)
-        DateColorArray(5) = Lookup.intColors(10)
-        DateColorArray(6) = Lookup.intColors(8)
-        DateColorArray(7) = Lookup.intColors(1)
-        DateColorArray(8) = Lookup.intColors(0)
-        DateColorArray(9) = Lookup.intColors(22)
-        DateColorArray(10) = Lookup.intColors(15)
-        DateColorArray(11) = Lookup.intColors(19)
+        DateColorArray(0) = System.Convert.ToUInt32(RGB(MapPrefs.Month0Color(0), MapPrefs.Month0Color(1), MapPrefs.Month0Color(2)))
+        DateColorArray(1) = System.Convert.ToUInt32(RGB(MapPrefs.Month1Color(0), MapPrefs.Month1Color(1), MapPrefs.Month1Color(2)))
+        DateColorArray(2) = System.Convert.ToUInt32(RGB(MapPrefs.Month2Color(0), MapPrefs.Month2Color(1), MapPrefs.Month2Color(2)))
+        DateColorArray(3) = System.Convert.ToUInt32(RGB(MapPrefs.Month3Color(0), MapPrefs.Month3Color(1), MapPrefs.Month3Color(2)))
+        DateColorArray(4) = System.Convert.ToUInt32(RGB(MapPrefs.Month4Color(0), MapPrefs.Month4Color(1), MapPrefs.Month4Color(2)))
+        DateColorArray(5) = System.Convert.ToUInt32(RGB(MapPrefs.Month5Color(0), MapPrefs.Month5Color(1), MapPrefs.Month5Color(2)))
+        DateColorArray(6) = System.Convert.ToUInt32(RGB(MapPrefs.Month6Color(0), MapPrefs.Month6Color(1), MapPrefs.Month6Color(2)))
+        DateColorArray(7) = System.Convert.ToUInt32(RGB(MapPrefs.Month7Color(0), MapPrefs.Month7Color(1), MapPrefs.Month7Color(2)))
+        DateColorArray(8) = System.Convert.ToUInt32(RGB(MapPrefs.Month8Color(0), MapPrefs.Month8Color(1), MapPrefs.Month8Color(2)))
+        DateColorArray(9) = System.Convert.ToUInt32(RGB(MapPrefs.Month9Color(0), MapPrefs.Month9Color(1), MapPrefs.Month9Color(2)))
+        DateColorArray(10) = System.Convert.ToUInt32(RGB(MapPrefs.Month10Color(0), MapPrefs.Month10Color(1), MapPrefs.Month10Color(2)))
+        DateColorArray(11) = System.Convert.ToUInt32(RGB(MapPrefs.Month11Color(0), MapPrefs.Month11Color(1), MapPrefs.Month11Color(2)))
         DateColorArray(12) = Lookup.intColors(20)
 
         'want to loop through all tornados chosen.
@@ -467,6 +467,7 @@ Partial Public Class main
         UserQ.SumDeaths = 0
         UserQ.SumDamage = 0
         ' Runs once per row, and each call reads one row and advances intRow.
+        intRow = 0
         For i As Integer = 0 To maxrows
 
             showTornado()

@@ -250,25 +250,20 @@ Partial Public Class main
                 oleQuery = oleQuery & ")"
             End If
 
-            ' MonthsToShow is only updated when some month is unchecked; with all twelve checked
-            ' it keeps its previous values. Months are not added to the SQL here.
-            If chkMonth0.Checked = False Or chkMonth1.Checked = False Or chkMonth2.Checked = False Or chkMonth3.Checked = False Or chkMonth4.Checked = False Or chkMonth5.Checked = False Or chkMonth6.Checked = False Or _
-               chkMonth7.Checked = False Or chkMonth8.Checked = False Or chkMonth9.Checked = False Or chkMonth10.Checked = False Or chkMonth11.Checked = False Then
-
-                UserQ.MonthsToShow(0) = chkMonth0.Checked
-                UserQ.MonthsToShow(1) = chkMonth1.Checked
-                UserQ.MonthsToShow(2) = chkMonth2.Checked
-                UserQ.MonthsToShow(3) = chkMonth3.Checked
-                UserQ.MonthsToShow(4) = chkMonth4.Checked
-                UserQ.MonthsToShow(5) = chkMonth5.Checked
-                UserQ.MonthsToShow(6) = chkMonth6.Checked
-                UserQ.MonthsToShow(7) = chkMonth7.Checked
-                UserQ.MonthsToShow(8) = chkMonth8.Checked
-                UserQ.MonthsToShow(9) = chkMonth9.Checked
-                UserQ.MonthsToShow(10) = chkMonth10.Checked
-                UserQ.MonthsToShow(11) = chkMonth11.Checked
-
-            End If
+            ' MonthsToShow follows the twelve month boxes on every retrieve. Months are not added to
+            ' the SQL here.
+            UserQ.MonthsToShow(0) = chkMonth0.Checked
+            UserQ.MonthsToShow(1) = chkMonth1.Checked
+            UserQ.MonthsToShow(2) = chkMonth2.Checked
+            UserQ.MonthsToShow(3) = chkMonth3.Checked
+            UserQ.MonthsToShow(4) = chkMonth4.Checked
+            UserQ.MonthsToShow(5) = chkMonth5.Checked
+            UserQ.MonthsToShow(6) = chkMonth6.Checked
+            UserQ.MonthsToShow(7) = chkMonth7.Checked
+            UserQ.MonthsToShow(8) = chkMonth8.Checked
+            UserQ.MonthsToShow(9) = chkMonth9.Checked
+            UserQ.MonthsToShow(10) = chkMonth10.Checked
+            UserQ.MonthsToShow(11) = chkMonth11.Checked
 
             If chkF0.Checked = False Or chkF1.Checked = False Or chkF2.Checked = False Or chkF3.Checked = False Or chkF4.Checked = False Or chkF5.Checked = False Then
 

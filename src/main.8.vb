@@ -55,6 +55,7 @@ Partial Public Class main
         btnRiversColor.BackColor = Color.FromArgb(MapPrefs.MapRiverColor(0), MapPrefs.MapRiverColor(1), MapPrefs.MapRiverColor(2))
         btnLakesColor.BackColor = Color.FromArgb(MapPrefs.MapLakeColor(0), MapPrefs.MapLakeColor(1), MapPrefs.MapLakeColor(2))
         btnRoadsColor.BackColor = Color.FromArgb(MapPrefs.MapRoadColor(0), MapPrefs.MapRoadColor(1), MapPrefs.MapRoadColor(2))
+        btnFAreaColor.BackColor = Color.FromArgb(MapPrefs.MapFAreaColor(0), MapPrefs.MapFAreaColor(1), MapPrefs.MapFAreaColor(2))
 
         chkF0.BackColor = Color.FromArgb(MapPrefs.F0Color(0), MapPrefs.F0Color(1), MapPrefs.F0Color(2))
         chkF1.BackColor = Color.FromArgb(MapPrefs.F1Color(0), MapPrefs.F1Color(1), MapPrefs.F1Color(2))

@@ -29,6 +29,28 @@ Public Class AnimationTests
     End Sub
 
     <Fact>
+    Public Sub RetrieveAndTop50AfterPlayStartAtTheFirstRow()
+        Using frm = Window.Open()
+            Window.Retrieve(frm, 1950, 2009)
+            frm.Button1.PerformClick()
+            Window.Raise(frm.anim_timer, "OnTick")
+            Window.Raise(frm.anim_timer, "OnTick")
+            frm.btnPause.PerformClick()
+            Window.Retrieve(frm, 1950, 2009)
+            Assert.Equal("16", frm.txtTornadoTotal.Text)
+            Assert.Equal(16, frm.lstTornados.Items.Count)
+            Assert.StartsWith("Kansas: 5/25/1955", frm.lstTornados.Items(0).ToString())
+
+            frm.Button1.PerformClick()
+            Window.Raise(frm.anim_timer, "OnTick")
+            frm.btnStop.PerformClick()
+            frm.FatalatiesToolStripMenuItem.PerformClick()
+            Assert.Equal("16", frm.txtTornadoTotal.Text)
+            Assert.Equal("281", frm.txtDeath.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J6_TourCentresTheMapOnTheTornado()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 1999)

@@ -70,6 +70,31 @@ Public Class MapTests
     End Sub
 
     <Fact>
+    Public Sub MonthColourButtonColoursThatMonthsTornadoes()
+        Using frm = Window.Open()
+            frm.TabControl1.SelectedTab = frm.TabPage3
+            Window.Modal(Sub() frm.btnMonth4.PerformClick(), Window.ChooseColor(Color.FromArgb(10, 200, 30)))
+            frm.chkShowMonthVis.Checked = True
+            Window.Retrieve(frm, 2008, 2008)
+            frm.btnDisplay.PerformClick()
+            ' The May 2008 Picher tornado.
+            Assert.True(Window.ShowsNear(frm, -94.9, 36.95, 10, 200, 30))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AreaColourButtonColoursTheAreaCircles()
+        Using frm = Window.Open()
+            Window.Retrieve(frm, 2008, 2008)
+            Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), frm.btnFAreaColor.BackColor.ToArgb())
+            Window.Modal(Sub() frm.btnFAreaColor.PerformClick(), Window.ChooseColor(Color.FromArgb(20, 40, 200)))
+            frm.chkBoxFArea.Checked = True
+            frm.btnDisplay.PerformClick()
+            Assert.True(Window.ShowsNear(frm, -94.9, 36.95, 20, 40, 200))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J14_CityShadingBandsAndNames()
         Using frm = Window.Open()
             frm.TabControl1.SelectedTab = frm.TabPage2

@@ -53,6 +53,18 @@ Public Class QueryTests
     End Sub
 
     <Fact>
+    Public Sub Retrieve_HidesAnUntickedMonthAndShowsItAgainWhenTicked()
+        Using frm = Window.Open()
+            frm.chkMonth4.Checked = False
+            Window.Retrieve(frm, 1950, 2009)
+            Assert.Equal("8", frm.txtTornadoTotal.Text)
+            frm.chkMonth4.Checked = True
+            Window.Retrieve(frm, 1950, 2009)
+            Assert.Equal("16", frm.txtTornadoTotal.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J3_DisplayRedrawsWithPathsAndMonthColours()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 1999)
@@ -64,7 +76,7 @@ Public Class QueryTests
 
             frm.chkShowMonthVis.Checked = True
             frm.btnDisplay.PerformClick()
-            Assert.True(Window.ShowsNear(frm, -97.9, 35.05, 192, 244, 198))
+            Assert.True(Window.ShowsNear(frm, -97.9, 35.05, 255, 127, 0))
             Assert.Equal(2, frm.lstTornados.Items.Count)
         End Using
     End Sub
