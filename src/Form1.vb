@@ -37,8 +37,10 @@ Partial Public Class main
             If txtCustomDPI.Text = "" Then
                 CustomUserQ = CustomUserQ & " AND DPI >= 0 "
             Else
-                ' Both DPI limits are inclusive, so 2 and 4 keep DPI 2, 3 and 4.
-                CustomUserQ = CustomUserQ & " AND DPI >= " & txtCustomDPI.Text & " AND DPI <= " & txtCustomDPIMax.Text
+                ' Both DPI limits are inclusive, so 2 and 4 keep DPI 2, 3 and 4. An empty upper box
+                ' leaves DPI without an upper limit.
+                CustomUserQ = CustomUserQ & " AND DPI >= " & txtCustomDPI.Text
+                If txtCustomDPIMax.Text <> "" Then CustomUserQ = CustomUserQ & " AND DPI <= " & txtCustomDPIMax.Text
             End If
             If txtcustomEventType.Text = "" Then
                 ' An empty event type matches every TORTYPE of 0 or more.

@@ -122,7 +122,7 @@ Module Lookup
         Wyoming = 56
         VirginIslands97 = 97
         VirginIslands2 = 98
-        PuortoRico = 98
+        PuortoRico = 99
     End Enum
 
     Public torStateAlabama As Integer = CInt(USStates.Alabama)
@@ -178,7 +178,7 @@ Module Lookup
     Public torStateWyoming As Short = CShort(USStates.Wyoming)
     Public torStateVirginIslands97 As Short = CShort(USStates.VirginIslands97)
     Public torStateVirginIslands2 As Short = CShort(USStates.VirginIslands2)
-    Public torStatePuortoRico As Short = CShort(USStates.VirginIslands2)
+    Public torStatePuortoRico As Short = CShort(USStates.PuortoRico)
 
     ''' <summary>
     ''' Lower limit of each damage band, indexed by band number; bands 0 and 1 both start at 0, and

@@ -21,9 +21,9 @@ Public Class clsTarget
 	End Structure
 
 	''' <summary>
-	''' Each value is used as a multiplier in PixelRadius, radius times RadiusUnits divided by
-	''' MapUnits. Members that share 0 all count as Milimeter there and are swapped for
-	''' DefaultRadiusUnits.
+	''' Each value is the unit's length in whole meters, used as a multiplier in PixelRadius, radius
+	''' times RadiusUnits divided by MapUnits. Members that share 0 all count as Milimeter there:
+	''' as radius units they are swapped for DefaultRadiusUnits, as map units they count as Meter.
 	''' </summary>
 	Public Enum DistanceUnits
 		Milimeter = 0
@@ -36,10 +36,10 @@ Public Class clsTarget
 		Inch = 0
 		Foot = 0
 		Yard = 1
-		Chain = 24
-		Furlong = 241
-		Mile = 1925
-		Degree = 133139
+		Chain = 20
+		Furlong = 201
+		Mile = 1609
+		Degree = 111320
 	End Enum
 
 
@@ -103,6 +103,7 @@ Public Class clsTarget
 
 		'Redraw circles
 		Call DrawTargets()
+		Return True
 
 	End Function
 
@@ -318,7 +319,7 @@ Public Class clsTarget
 
             'Get the radius of of the circle in terms of the map
             'Projection units
-            Y1 = .Center.y + (.Radius * .RadiusUnits / m_MapUnits)
+            Y1 = .Center.y + (.Radius * .RadiusUnits / If(m_MapUnits = DistanceUnits.Milimeter, DistanceUnits.Meter, m_MapUnits))
 
         End With
 

@@ -64,8 +64,8 @@ Partial Public Class main
                 strCity = CStr(sfCities.CellValue(1, iLoop))
                 dlng = sfCities.Shape(iLoop).Point(0).x
                 dlat = sfCities.Shape(iLoop).Point(0).y
+                AxMap1.AddLabel(MapPrefs.hndCities, strCity, CityLabelFontColor, dlng, dlat, tkHJustification.hjLeft)
             End If
-            AxMap1.AddLabel(MapPrefs.hndCities, strCity, CityLabelFontColor, dlng, dlat, tkHJustification.hjLeft)
             AxMap1.set_ShapePointColor(MapPrefs.hndCities, iLoop, Convert.ToUInt32(RGB(CityLabelFontBG, CityLabelFontBG, CityLabelFontBG)))
         Next iLoop
 
@@ -124,6 +124,8 @@ Partial Public Class main
                     arColor(2) = 10
                 End If
                 If UserQ.ShowCountyNames Then
+                    dlng = sfCounties.Shape(iLoop).Point(0).x
+                    dlat = sfCounties.Shape(iLoop).Point(0).y
                     AxMap1.AddLabel(MapPrefs.hndCounties, ctyName, CountyNameFontColor, dlng, dlat, tkHJustification.hjLeft)
                 End If
                 If UserQ.ShowCountyPop Then
@@ -145,7 +147,7 @@ Partial Public Class main
         LoadData()
         Dim red As Int32
         Dim newColorStr As String
-        newColorStr = CStr(MapPrefs.MapColor(0)) & CStr(MapPrefs.MapColor(1)) & CStr(MapPrefs.MapColor(2))
+        newColorStr = CStr(Color.FromArgb(MapPrefs.MapColor(0), MapPrefs.MapColor(1), MapPrefs.MapColor(2)).ToArgb())
         red = CInt(newColorStr)
 
         btnMapColor.BackColor = Color.FromArgb(red)
@@ -416,9 +418,7 @@ Partial Public Class main
         strInjury += "Damage: " & iDamage & vbCrLf
         txtCurrentTornado.Text = strInjury
         Dim helone As Date
-        helone.AddMonths(iMonth)
-        helone.AddDays(iDay)
-        helone.AddYears(iYear)
+        helone = DateSerial(iYear, iMonth, iDay)
         ctrlWidth.AddBoldedDate(helone)
         ' intRow advances even after an error, so a bad row never stalls the pass.
         intRow += 1

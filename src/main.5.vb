@@ -79,6 +79,7 @@ Partial Public Class main
 
             x = x + 1
         Loop Until Line Is Nothing
+        objReader.Close()
 
         EditShapeFile()
 
@@ -124,6 +125,10 @@ Partial Public Class main
         Dim vecStart As Point = New PointClass
         Dim vecEnd As Point = New PointClass
         Dim pTemp As Point
+
+        ' The conversion works on copies, so the caller's points keep their degrees.
+        ptStart = New PointClass With {.x = ptStart.x, .y = ptStart.y}
+        ptEnd = New PointClass With {.x = ptEnd.x, .y = ptEnd.y}
 
         'Convert from degrees to radians
         ptStart.x = ptStart.x * 3.14159 / 180
@@ -202,6 +207,9 @@ Partial Public Class main
             maxrows = ds.Tables("Tornado").Rows.Count - 1
             oleConnection.Close()
         Catch
+            ' The dataset was cleared above, so a failed query leaves no rows.
+            maxrows = -1
+            oleConnection.Close()
             MsgBox("There was a problem running your query. Please make sure you have selected at least 1 state and one item to display. If the problem persists plesae make sure the tornado files are in the right directory (reinstall if neccesary). Thanks!")
         End Try
 

@@ -54,8 +54,10 @@ Partial Public Class main
         Dim pt1 As Point = New Point
         Dim shape As Shape = New Shape
         ' Every run targets this same path. StartEditingShapes must come before any
-        ' EditInsertField or EditInsertShape call.
+        ' EditInsertField or EditInsertShape call. Nothing is written or added to the map when the
+        ' shapefile cannot be created.
         temp = shp.CreateNew("c:\temp\tornados2.shp", ShpfileType.SHP_POINT)
+        If Not temp Then Exit Sub
         temp = shp.StartEditingShapes(True, Nothing)
 
         ' add the Year field to the Shapefile

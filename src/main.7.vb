@@ -61,7 +61,7 @@ Partial Public Class main
         pntTemp = New MapWinGIS.Point
 
         shpNewTornado = New MapWinGIS.Shape
-        MapPrefs.hndEditLayer = shpTempLayer.CreateNew("c:\tornado\temp\tornadotemp.shp", ShpfileType.SHP_POINT)
+        test = shpTempLayer.CreateNew("c:\tornado\temp\tornadotemp.shp", ShpfileType.SHP_POINT)
         ' Fields and shapes can only be inserted while the shapefile is in editing mode.
         ' StopEditingShapes after the loop closes that session.
         test = shpTempLayer.StartEditingShapes(True, Nothing)
@@ -242,23 +242,23 @@ Partial Public Class main
         idxFscale = shpTempLayer.NumFields
         test = shpTempLayer.EditInsertField(fld, idxFscale, Nothing)
 
-        For i = 1 To maxrows
-            ' Each row is wrapped in its own Try, so a value that cannot be converted (a DBNull in
-            ' a numeric column, for example) ends that row's writes and the loop carries on with
-            ' the next i.
+        For i = 0 To maxrows
+            ' Row i of the table becomes shape i. Each row is wrapped in its own Try, so a value
+            ' that cannot be converted (a DBNull in a numeric column, for example) ends that row's
+            ' writes and the loop carries on with the next i.
             Try
-                dblStLat = ds.Tables("Tornado").Rows(intRow).Item("StLat")
-                dblStLon = ds.Tables("Tornado").Rows(intRow).Item("StLon")
-                dblSpLat = ds.Tables("Tornado").Rows(intRow).Item("SpLat")
-                dblSpLon = ds.Tables("Tornado").Rows(intRow).Item("SpLon")
-                intDamage = ds.Tables("Tornado").Rows(intRow).Item("Damage")
-                intInjuries = ds.Tables("Tornado").Rows(intRow).Item("Injuries")
-                intDeaths = ds.Tables("Tornado").Rows(intRow).Item("Fatalities")
-                intDay = ds.Tables("Tornado").Rows(intRow).Item("Day")
-                intMonth = ds.Tables("Tornado").Rows(intRow).Item("Month")
-                intYear = ds.Tables("Tornado").Rows(intRow).Item("Year")
-                intState = ds.Tables("Tornado").Rows(intRow).Item("State")
-                lngFscale = ds.Tables("Tornado").Rows(intRow).Item("FArea")
+                dblStLat = ds.Tables("Tornado").Rows(i).Item("StLat")
+                dblStLon = ds.Tables("Tornado").Rows(i).Item("StLon")
+                dblSpLat = ds.Tables("Tornado").Rows(i).Item("SpLat")
+                dblSpLon = ds.Tables("Tornado").Rows(i).Item("SpLon")
+                intDamage = ds.Tables("Tornado").Rows(i).Item("Damage")
+                intInjuries = ds.Tables("Tornado").Rows(i).Item("Injuries")
+                intDeaths = ds.Tables("Tornado").Rows(i).Item("Fatalities")
+                intDay = ds.Tables("Tornado").Rows(i).Item("Day")
+                intMonth = ds.Tables("Tornado").Rows(i).Item("Month")
+                intYear = ds.Tables("Tornado").Rows(i).Item("Year")
+                intState = ds.Tables("Tornado").Rows(i).Item("State")
+                lngFscale = ds.Tables("Tornado").Rows(i).Item("FScale")
                 pntTemp = New MapWinGIS.Point
                 ' The map x coordinate is the negated StLon, while the StLon attribute written
                 ' below keeps the value as read. Example: StLon 97.5 is plotted at x = -97.5.
@@ -288,7 +288,6 @@ Partial Public Class main
                 test = shpTempLayer.EditCellValue(idxInjur, i, intInjuries)
                 test = shpTempLayer.EditCellValue(idxDamage, i, intDamage)
                 test = shpTempLayer.EditCellValue(idxFscale, i, lngFscale)
-                i = i + 1
 
             Catch
             End Try
@@ -296,7 +295,7 @@ Partial Public Class main
 
         ' Edits are committed before the layer is handed to the map.
         test = shpTempLayer.StopEditingShapes(True, True, Nothing)
-        AxMap1.AddLayer(shpTempLayer, True)
+        MapPrefs.hndEditLayer = AxMap1.AddLayer(shpTempLayer, True)
         ' RGB(255, 255, 255) packs to 16777215, which draws the points white. The map's colour
         ' parameters are unsigned, which is why the value goes through Convert.ToUInt32.
         AxMap1.set_ShapeLayerPointColor(MapPrefs.hndEditLayer, Convert.ToUInt32(RGB(255, 255, 255)))
@@ -364,8 +363,9 @@ Partial Public Class main
         Dim width As Integer
         Dim farea As Double
 
-        ' intTourCounter must be a valid row index into the Tornado table; Rows() throws
-        ' otherwise. This handler reads it but does not change it.
+        ' intTourCounter must be a valid row index into the Tornado table, so with no rows there
+        ' is nothing to centre on. This handler reads it but does not change it.
+        If intTourCounter > maxrows Then Exit Sub
         lat = ds.Tables("Tornado").Rows(intTourCounter).Item("StLat")
         lon = ds.Tables("Tornado").Rows(intTourCounter).Item("StLon")
 

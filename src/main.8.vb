@@ -194,9 +194,9 @@ Partial Public Class main
         current_selection = 0
         intScreenx = intLocX
         intScreeny = intLocY
-        ' These are Integers, so PixelToProj's results are rounded to whole units on return. The
-        ' SQL and the "Location" line use the rounded values.
-        Dim locX, locY, locX2, locY2, locX3, locY3 As Integer
+        ' PixelToProj's results are kept as they are, so a box smaller than a degree selects
+        ' what lies inside it. The SQL and the "Location" line use these values.
+        Dim locX, locY, locX2, locY2, locX3, locY3 As Double
         AxMap1.PixelToProj(intLocX, intLocY, locX, locY)
 
         AxMap1.PixelToProj(intLocX2, intLocY2, locX2, locY2)
@@ -312,9 +312,9 @@ Partial Public Class main
     End Sub
 
     Private Sub txtStartYear_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartYear.Leave
-        ' Both bounds are exclusive, so typing exactly the minimum or maximum year turns the text
-        ' red and leaves the control unchanged. CDbl throws on text that is not a number.
-        If CDbl(txtStartYear.Text) > ctrlStartYear.Minimum And CDbl(txtStartYear.Text) < ctrlStartYear.Maximum Then
+        ' Both bounds are inclusive. A year outside them, or text that is not a number, turns the
+        ' text red and leaves the control unchanged.
+        If IsNumeric(txtStartYear.Text) AndAlso CDbl(txtStartYear.Text) >= ctrlStartYear.Minimum AndAlso CDbl(txtStartYear.Text) <= ctrlStartYear.Maximum Then
             Me.ctrlStartYear.Value = CInt(txtStartYear.Text)
             txtStartYear.ForeColor = Color.Black
         Else
@@ -326,8 +326,8 @@ Partial Public Class main
 
     End Sub
     Private Sub txtEndYear_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEndYear.Leave
-        ' Same exclusive bounds as the start year.
-        If CDbl(txtEndYear.Text) > ctrlEndYear.Minimum And CDbl(txtEndYear.Text) < ctrlEndYear.Maximum Then
+        ' Same inclusive bounds as the start year.
+        If IsNumeric(txtEndYear.Text) AndAlso CDbl(txtEndYear.Text) >= ctrlEndYear.Minimum AndAlso CDbl(txtEndYear.Text) <= ctrlEndYear.Maximum Then
             ctrlEndYear.Value = CInt(txtEndYear.Text)
             txtEndYear.ForeColor = Color.Black
         Else

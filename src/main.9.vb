@@ -48,9 +48,8 @@ Partial Public Class main
         ' on Cancel the captured bitmap is simply not saved.
         If SaveDialog.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
 
-        ' The Select Case compares the extension case-sensitively, so ".PNG" or ".Ico" falls
-        ' through to Case Else.
-        strImageName = System.IO.Path.GetExtension(SaveDialog.FileName)
+        ' The extension is compared in lower case, so ".PNG" or ".Ico" is matched too.
+        strImageName = System.IO.Path.GetExtension(SaveDialog.FileName).ToLower()
         Select Case strImageName
             Case ".bmp"
                 strImageType = System.Drawing.Imaging.ImageFormat.Bmp
@@ -110,7 +109,8 @@ Partial Public Class main
 
     Private Sub btnGetFile_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetFile.Click
         ' The year boxes are stored in UserQ before the query string is built on the following
-        ' lines.
+        ' lines. Year text that is not a number is shown red by the boxes and retrieves nothing.
+        If Not IsNumeric(txtStartYear.Text) Or Not IsNumeric(txtEndYear.Text) Then Exit Sub
         UserQ.StartYear = txtStartYear.Text
         UserQ.EndYear = txtEndYear.Text
         ' The description panel is hidden because the row it showed may no longer exist after the
@@ -184,7 +184,7 @@ Partial Public Class main
 
     End Sub
     Private Sub ImportDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDataToolStripMenuItem.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         GetFile(Me.OpenFileDialog1.FileName)
 
         Dim MyConnection As OleDbConnection
@@ -202,8 +202,9 @@ Partial Public Class main
         MyConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=c:\tornado\tornado.mdb"
 
         MyConnection.Open()
-        ' ds is emptied before the Fill below, so only rows from this import are in it afterwards.
+        ' ds is emptied, and the INSERTs below return no rows, so no rows are left to display.
         ds.Clear()
+        maxrows = -1
 
         MySqlStr = "Select * from Tornado"
 
@@ -266,7 +267,7 @@ Partial Public Class main
     End Sub
 
     Private Sub ExportShapeFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportShapeFileToolStripMenuItem.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         EditShapeFile()
 

@@ -79,10 +79,9 @@ Partial Public Class main
     ''' </summary>
     Public da As OleDbDataAdapter
     ''' <summary>
-    ''' Integer fields start at 0 when the form is created. Code reading maxrows, intRow or
-    ''' intChunkEnd before they are assigned gets zero, not an error.
+    ''' The index of the last row of ds, -1 while there are none, as before the first query.
     ''' </summary>
-    Public maxrows As Integer
+    Public maxrows As Integer = -1
     Public UserQ As UserQuery
     ''' <summary>
     ''' This is fully qualified because both MapWinGIS and System.Drawing are imported and each

@@ -53,8 +53,15 @@ Public Class AnimationTests
     <Fact>
     Public Sub J6_TourCentresTheMapOnTheTornado()
         Using frm = Window.Open()
-            Window.Retrieve(frm, 1999, 1999)
             frm.TabControl1.SelectedTab = frm.TornadHistory
+            ' Before any retrieve there is nothing to tour.
+            Dim before As PointF = Window.Centre(frm)
+            frm.Button10.PerformClick()
+            Window.Raise(frm.chunkTimer, "OnTick")
+            Assert.Equal(before, Window.Centre(frm))
+            frm.Button10.PerformClick()
+
+            Window.Retrieve(frm, 1999, 1999)
             frm.Button10.PerformClick()
             Window.Raise(frm.chunkTimer, "OnTick")
             Assert.Equal(New PointF(-97.9F, 35.05F), Window.Centre(frm))

@@ -138,6 +138,15 @@ Public Class MapTests
             Assert.False(Window.ShowsNear(frm, -97.9, 35.38, 255, 255, 255))
             Window.Raise(frm.chkCountyNames, "OnClick")
             Assert.True(Window.ShowsNear(frm, -97.9, 35.38, 255, 255, 255))
+
+            ' Kiowa (2500) is too small for a name alone; with population shading it is named
+            ' right of its first corner (-99.57, 37.39), seen zoomed in.
+            frm.btnZoomIn.PerformClick()
+            Window.Drag(frm, -99.57, 37.39, -99.57, 37.39)
+            Window.Drag(frm, -99.57, 37.39, -99.57, 37.39)
+            Assert.False(Window.ShowsNear(frm, -99.35, 37.35, 255, 255, 255))
+            Window.Raise(frm.chkCountyPop, "OnClick")
+            Assert.True(Window.ShowsNear(frm, -99.35, 37.35, 255, 255, 255))
         End Using
     End Sub
 
@@ -162,8 +171,14 @@ Public Class MapTests
     <Fact>
     Public Sub J19_ExportWritesTheImportedRecordsAsAPointShapefile()
         Using frm = Window.Open()
+            ' Without C:\temp nothing is written and no layer is added: the first imported point
+            ' is not drawn.
+            Directory.Delete(Path.Combine(Window.DriveC, "temp"), True)
             Window.Import(frm)
-            File.Delete(Path.Combine(Window.DriveC, "temp", "tornados2.shp"))
+            Assert.False(Window.ShowsNear(frm, -97.98, 35.47, 255, 0, 0))
+            Directory.CreateDirectory(Path.Combine(Window.DriveC, "temp"))
+            Window.Modal(Sub() frm.ExportShapeFileToolStripMenuItem.PerformClick(), Sub(f) f.Close())
+            Assert.False(File.Exists(Path.Combine(Window.DriveC, "temp", "tornados2.shp")))
 
             Window.Modal(Sub() frm.ExportShapeFileToolStripMenuItem.PerformClick(), Window.ChooseFile(Path.Combine(Window.DriveC, "storms.csv")))
             Dim shp As New MapWinGIS.Shapefile
@@ -203,11 +218,24 @@ Public Class MapTests
             Assert.Equal(1975, frm.ctrlStartYear.Value)
             Assert.Equal(Color.Black, frm.txtStartYear.ForeColor)
 
-            ' Both bounds are outside the range: 2010 is the slider's maximum.
+            ' Both bounds are inside the range: 2010 is the slider's maximum, 1950 its minimum.
             frm.txtEndYear.Text = "2010"
             Window.Raise(frm.txtEndYear, "OnLeave")
-            Assert.Equal(2004, frm.ctrlEndYear.Value)
-            Assert.Equal(Color.Red, frm.txtEndYear.ForeColor)
+            Assert.Equal(2010, frm.ctrlEndYear.Value)
+            Assert.Equal(Color.Black, frm.txtEndYear.ForeColor)
+            frm.txtStartYear.Text = "1950"
+            Window.Raise(frm.txtStartYear, "OnLeave")
+            Assert.Equal(1950, frm.ctrlStartYear.Value)
+
+            For Each pair In {Tuple.Create(frm.txtStartYear, "19x0"), Tuple.Create(frm.txtEndYear, "20x0"), Tuple.Create(frm.txtEndYear, "2011")}
+                pair.Item1.Text = pair.Item2
+                Window.Raise(pair.Item1, "OnLeave")
+                Assert.Equal(Color.Red, pair.Item1.ForeColor)
+            Next
+            Assert.Equal(1950, frm.ctrlStartYear.Value)
+            Assert.Equal(2010, frm.ctrlEndYear.Value)
+            frm.btnGetFile.PerformClick()
+            Assert.Equal(0, frm.lstTornados.Items.Count)
         End Using
     End Sub
 
@@ -230,15 +258,25 @@ Public Class MapTests
             Dim x, y As Double
             frm.AxMap1.ProjToPixel(-97.5, 35.5, x, y)
             frm.targ.Acquiring = True
-            ' 100 km is 100 * 1000 / 133139 = 0.751 degrees.
-            frm.targ.Add(x, y, 100, map_app.clsTarget.DistanceUnits.Kilometer, Color.Red)
-            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 + 0.751, 255, 0, 0))
+            ' 100 km is 100 * 1000 / 111320 = 0.898 degrees.
+            Assert.True(CBool(frm.targ.Add(x, y, 100, map_app.clsTarget.DistanceUnits.Kilometer, Color.Red)))
+            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 + 0.898, 255, 0, 0))
 
             frm.btnZoomIn.PerformClick()
             Window.Drag(frm, -97.0, 36.0, -97.0, 36.0)
             Window.Drag(frm, -97.0, 36.0, -97.0, 36.0)
-            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 + 0.751, 255, 0, 0))
-            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 - 0.751, 255, 0, 0))
+            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 + 0.898, 255, 0, 0))
+            Assert.True(Window.ShowsNear(frm, -97.5, 35.5 - 0.898, 255, 0, 0))
+
+            ' On a map in meters a mile is 1609 map units; map units of 0 count as meters.
+            Dim px, y0, y1 As Double
+            frm.AxMap1.ProjToPixel(0, 0, px, y0)
+            frm.AxMap1.ProjToPixel(0, 1609, px, y1)
+            frm.targ.MapUnits = map_app.clsTarget.DistanceUnits.Meter
+            frm.targ.Add(x, y, 1, map_app.clsTarget.DistanceUnits.Mile, Color.Red)
+            Assert.Equal(Math.Abs(y1 - y0), frm.targ.PixelRadius(1), 6)
+            frm.targ.MapUnits = map_app.clsTarget.DistanceUnits.Milimeter
+            Assert.Equal(Math.Abs(y1 - y0), frm.targ.PixelRadius(1), 6)
         End Using
     End Sub
 

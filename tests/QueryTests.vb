@@ -14,6 +14,7 @@ Public Class QueryTests
             Assert.Equal(1, frm.lstTornados.Items.Count)
             Assert.Equal("1", frm.txtTornadoTotal.Text)
             Assert.True(Window.ShowsNear(frm, -94.9, 36.95, 255, 156, 42))
+            Assert.Contains(New Date(2008, 5, 10), frm.ctrlWidth.BoldedDates)
 
             Window.Retrieve(frm, 1950, 2010)
             Assert.Equal(16, frm.lstTornados.Items.Count)
@@ -49,6 +50,7 @@ Public Class QueryTests
             frm.TreeView1.Nodes(20).Checked = False
             Dim messages = Window.Modal(Sub() Window.Retrieve(frm, 1950, 2010))
             Assert.StartsWith("There was a problem running your query.", Assert.Single(messages))
+            Assert.Equal(0, frm.lstTornados.Items.Count)
         End Using
     End Sub
 
@@ -134,6 +136,16 @@ Public Class QueryTests
 
             Window.Retrieve(frm, 1950, 1950)
             Assert.StartsWith("Oklahoma: 6/15/2003", Assert.Single(frm.lstTornados.Items.Cast(Of Object)).ToString())
+
+            ' A lower DPI limit with the upper box empty: DPI 5100, 6800 and 9000.
+            frm.CustomToolStripMenuItem.PerformClick()
+            frm.txtCustomYearStart.Text = "1950"
+            frm.txtCustomYearEnd.Text = "2010"
+            frm.txtcustomEventType.Text = ""
+            frm.txtCustomDPI.Text = "5000"
+            frm.Button5.PerformClick()
+            Assert.Empty(Window.Modal(Sub() Window.Retrieve(frm, 1950, 1950)))
+            Assert.Equal(3, frm.lstTornados.Items.Count)
         End Using
     End Sub
 
@@ -175,9 +187,13 @@ Public Class QueryTests
             frm.ctrlStartYear.Value = 1999
             frm.ctrlEndYear.Value = 2003
             Dim messages = Window.Modal(Sub() Window.Drag(frm, -99.2, 36.2, -95.8, 33.7))
-            Assert.Equal(4, messages.Count)
+            Assert.Equal(5, messages.Count)
             Assert.Contains("Date: 5/3/1999", messages(0))
             Assert.Contains("Force: 5", messages(0))
+
+            ' A box a fifth of a degree wide around the start of the Moore tornado.
+            messages = Window.Modal(Sub() Window.Drag(frm, -98.0, 35.15, -97.8, 34.95))
+            Assert.Contains("Date: 5/3/1999", Assert.Single(messages))
         End Using
     End Sub
 
@@ -197,6 +213,19 @@ Public Class QueryTests
                     Assert.Equal(3L, cmd.ExecuteScalar())
                 End Using
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Import_CancelledReadsNothing_AndLeavesNoRowsToDisplay()
+        Using frm = Window.Open()
+            Assert.Empty(Window.Modal(Sub() frm.ImportDataToolStripMenuItem.PerformClick(), Sub(f) f.Close()))
+            Assert.Equal(0, frm.oTornadoList.Count)
+
+            Window.Retrieve(frm, 1999, 1999)
+            Window.Import(frm)
+            frm.btnDisplay.PerformClick()
+            Assert.Equal(0, frm.lstTornados.Items.Count)
         End Using
     End Sub
 

@@ -163,7 +163,11 @@ Namespace MapWinGIS
             End Get
         End Property
 
+        ''' <summary>
+        ''' Fails when the folder of the new file does not exist.
+        ''' </summary>
         Public Function CreateNew(ByVal ShapefileName As String, ByVal ShapefileType As ShpfileType) As Boolean
+            If Not IO.Directory.Exists(IO.Path.GetDirectoryName(DriveC.LocalPath(ShapefileName))) Then Return False
             m_Path = ShapefileName
             Me.ShapefileType = ShapefileType
             Shapes.Clear()
