@@ -1,4 +1,0 @@
-Partial Public Class main
-    Inherits System.Windows.Forms.Form
-
-End Class
