@@ -60,8 +60,8 @@ Module Lookup
     'US States enums used for database info on states
     Public Structure USState
         Dim intID As Integer
-        Dim intStateName As String
-        Dim intStateTornadoTotal As String
+        Dim strStateName As String
+        Dim strStateTornadoTotal As String
     End Structure
 
     ''' <summary>
@@ -122,7 +122,7 @@ Module Lookup
         Wyoming = 56
         VirginIslands97 = 97
         VirginIslands2 = 98
-        PuortoRico = 99
+        PuertoRico = 99
     End Enum
 
     Public torStateAlabama As Integer = CInt(USStates.Alabama)
@@ -178,7 +178,7 @@ Module Lookup
     Public torStateWyoming As Short = CShort(USStates.Wyoming)
     Public torStateVirginIslands97 As Short = CShort(USStates.VirginIslands97)
     Public torStateVirginIslands2 As Short = CShort(USStates.VirginIslands2)
-    Public torStatePuortoRico As Short = CShort(USStates.PuortoRico)
+    Public torStatePuertoRico As Short = CShort(USStates.PuertoRico)
 
     ''' <summary>
     ''' Lower limit of each damage band, indexed by band number; bands 0 and 1 both start at 0, and

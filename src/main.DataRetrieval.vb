@@ -31,7 +31,7 @@ Partial Public Class main
                 LineValues = Line.Split(","c)
 
                 'Iterate over Tornado object fields positioning the appropriate data in them
-                oTornado.year = CInt(CDbl(LineValues(0)))
+                oTornado.Year = CInt(CDbl(LineValues(0)))
                 oTornado.Num = CInt(LineValues(1))
                 oTornado.State = CInt(CDbl(LineValues(2)))
                 oTornado.Month = CInt(LineValues(3))
@@ -329,7 +329,7 @@ Partial Public Class main
     End Sub
 
     'Handles the yearslider action
-    Private Sub CtrlYear_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctrlStartYear.Scroll
+    Private Sub ctrlStartYear_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctrlStartYear.Scroll
         txtStartYear.Text = (Me.ctrlStartYear.Value)
         txtStartYear2.Text = (Me.ctrlStartYear.Value)
     End Sub
@@ -392,9 +392,9 @@ Partial Public Class main
     End Sub
 
     Private Sub chkRoads_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRoads.Click
-        If AxMap1.get_LayerVisible(MapPrefs.hndroads) Then
-            AxMap1.set_LayerVisible(MapPrefs.hndroads, False)
-        Else : AxMap1.set_LayerVisible(MapPrefs.hndroads, True)
+        If AxMap1.get_LayerVisible(MapPrefs.hndRoads) Then
+            AxMap1.set_LayerVisible(MapPrefs.hndRoads, False)
+        Else : AxMap1.set_LayerVisible(MapPrefs.hndRoads, True)
         End If
     End Sub
 

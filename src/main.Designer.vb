@@ -22,7 +22,7 @@ Partial Public Class main
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton
         Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton
-        Me.ViewTop10ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ViewTop50ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.FatalatiesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.InjuriesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DamageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -153,7 +153,7 @@ Partial Public Class main
         Me.chkMonth1 = New System.Windows.Forms.CheckBox
         Me.chkMonth0 = New System.Windows.Forms.CheckBox
         Me.Button2 = New System.Windows.Forms.Button
-        Me.ctrlWidth = New System.Windows.Forms.MonthCalendar
+        Me.calTornadoDates = New System.Windows.Forms.MonthCalendar
         Me.btnStop = New System.Windows.Forms.Button
         Me.btnReverse = New System.Windows.Forms.Button
         Me.btnForward = New System.Windows.Forms.Button
@@ -170,7 +170,7 @@ Partial Public Class main
         Me.OrderByForceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OrderByInjuriesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OrderByDeathToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.OrderByMonthToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.OrderByDimensionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MonthToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.YearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -352,7 +352,7 @@ Partial Public Class main
         'ToolStripDropDownButton1
         '
         Me.ToolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewTop10ToolStripMenuItem, Me.QueryToolStripMenuItem})
+        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewTop50ToolStripMenuItem, Me.QueryToolStripMenuItem})
         Me.ToolStripDropDownButton1.Image = CType(resources.GetObject("ToolStripDropDownButton1.Image"), System.Drawing.Image)
         Me.ToolStripDropDownButton1.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
@@ -360,12 +360,12 @@ Partial Public Class main
         Me.ToolStripDropDownButton1.Text = "ToolStripDropDownButton1"
         Me.ToolStripDropDownButton1.ToolTipText = "Run statis queries"
         '
-        'ViewTop10ToolStripMenuItem
+        'ViewTop50ToolStripMenuItem
         '
-        Me.ViewTop10ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FatalatiesToolStripMenuItem, Me.InjuriesToolStripMenuItem, Me.DamageToolStripMenuItem, Me.LengthOfPathToolStripMenuItem, Me.LongestToolStripMenuItem, Me.WidestToolStripMenuItem})
-        Me.ViewTop10ToolStripMenuItem.Name = "ViewTop10ToolStripMenuItem"
-        Me.ViewTop10ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.ViewTop10ToolStripMenuItem.Text = "View Top 50"
+        Me.ViewTop50ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FatalatiesToolStripMenuItem, Me.InjuriesToolStripMenuItem, Me.DamageToolStripMenuItem, Me.LengthOfPathToolStripMenuItem, Me.LongestToolStripMenuItem, Me.WidestToolStripMenuItem})
+        Me.ViewTop50ToolStripMenuItem.Name = "ViewTop50ToolStripMenuItem"
+        Me.ViewTop50ToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.ViewTop50ToolStripMenuItem.Text = "View Top 50"
         '
         'FatalatiesToolStripMenuItem
         '
@@ -1744,13 +1744,13 @@ Partial Public Class main
         Me.Button2.Text = "Clear Map"
         Me.Button2.UseVisualStyleBackColor = True
         '
-        'ctrlWidth
+        'calTornadoDates
         '
-        Me.ctrlWidth.Location = New System.Drawing.Point(619, 522)
-        Me.ctrlWidth.MinDate = New Date(1950, 1, 1, 0, 0, 0, 0)
-        Me.ctrlWidth.Name = "ctrlWidth"
-        Me.ctrlWidth.TabIndex = 4
-        Me.ctrlWidth.Visible = False
+        Me.calTornadoDates.Location = New System.Drawing.Point(619, 522)
+        Me.calTornadoDates.MinDate = New Date(1950, 1, 1, 0, 0, 0, 0)
+        Me.calTornadoDates.Name = "calTornadoDates"
+        Me.calTornadoDates.TabIndex = 4
+        Me.calTornadoDates.Visible = False
         '
         'btnStop
         '
@@ -1853,7 +1853,7 @@ Partial Public Class main
         '
         'QueryToolStripMenuItem
         '
-        Me.QueryToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OrderByDateToolStripMenuItem, Me.OrderByForceToolStripMenuItem, Me.OrderByInjuriesToolStripMenuItem, Me.OrderByDeathToolStripMenuItem, Me.OrderByMonthToolStripMenuItem, Me.LocationToolStripMenuItem, Me.CustomToolStripMenuItem})
+        Me.QueryToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OrderByDateToolStripMenuItem, Me.OrderByForceToolStripMenuItem, Me.OrderByInjuriesToolStripMenuItem, Me.OrderByDeathToolStripMenuItem, Me.OrderByDimensionsToolStripMenuItem, Me.LocationToolStripMenuItem, Me.CustomToolStripMenuItem})
         Me.QueryToolStripMenuItem.Name = "QueryToolStripMenuItem"
         Me.QueryToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.QueryToolStripMenuItem.Text = "Query"
@@ -1886,12 +1886,12 @@ Partial Public Class main
         Me.OrderByDeathToolStripMenuItem.Size = New System.Drawing.Size(167, 22)
         Me.OrderByDeathToolStripMenuItem.Text = "Order By Death"
         '
-        'OrderByMonthToolStripMenuItem
+        'OrderByDimensionsToolStripMenuItem
         '
-        Me.OrderByMonthToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WidthDescendingToolStripMenuItem, Me.LengthDescendingToolStripMenuItem})
-        Me.OrderByMonthToolStripMenuItem.Name = "OrderByMonthToolStripMenuItem"
-        Me.OrderByMonthToolStripMenuItem.Size = New System.Drawing.Size(167, 22)
-        Me.OrderByMonthToolStripMenuItem.Text = "Dimensions"
+        Me.OrderByDimensionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WidthDescendingToolStripMenuItem, Me.LengthDescendingToolStripMenuItem})
+        Me.OrderByDimensionsToolStripMenuItem.Name = "OrderByDimensionsToolStripMenuItem"
+        Me.OrderByDimensionsToolStripMenuItem.Size = New System.Drawing.Size(167, 22)
+        Me.OrderByDimensionsToolStripMenuItem.Text = "Dimensions"
         '
         'DateToolStripMenuItem
         '
@@ -2225,7 +2225,7 @@ Partial Public Class main
         Me.Controls.Add(Me.btnDisplay)
         Me.Controls.Add(Me.Button3)
         Me.Controls.Add(Me.MainToolStrip)
-        Me.Controls.Add(Me.ctrlWidth)
+        Me.Controls.Add(Me.calTornadoDates)
         Me.Controls.Add(Me.AxMap1)
         Me.Controls.Add(Me.Panel2)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)

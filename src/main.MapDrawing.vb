@@ -38,13 +38,13 @@ Partial Public Class main
         Dim Intensity As Integer
         Dim CityLabelFontSize As Short
         Dim CityLabelFontColor As UInteger
-        Dim CityLabelFontBG As UInteger
+        Dim CityShade As UInteger
         Dim iLoop As Integer
         Dim strCity As String
         Dim dlng, dlat As Double
 
         CityLabelFontColor = Convert.ToUInt32(RGB(255, 255, 255))
-        CityLabelFontBG = 0
+        CityShade = 0
         CityLabelFontSize = 2
         AxMap1.UseLabelCollision(MapPrefs.hndCities) = True
         For iLoop = 0 To sfCities.NumShapes - 1
@@ -53,20 +53,20 @@ Partial Public Class main
             ' to 50 drop to 10.
             Intensity = sfCities.CellValue(8, iLoop) / MapPrefs.CityIntensity
             If Intensity > 255 Then
-                CityLabelFontBG = 255
+                CityShade = 255
             ElseIf Intensity > 50 Then
-                CityLabelFontBG = Intensity
+                CityShade = Intensity
             Else
-                CityLabelFontBG = 10
+                CityShade = 10
             End If
 
-            If (CityLabelFontBG >= 20) Then
+            If (CityShade >= 20) Then
                 strCity = CStr(sfCities.CellValue(1, iLoop))
                 dlng = sfCities.Shape(iLoop).Point(0).x
                 dlat = sfCities.Shape(iLoop).Point(0).y
                 AxMap1.AddLabel(MapPrefs.hndCities, strCity, CityLabelFontColor, dlng, dlat, tkHJustification.hjLeft)
             End If
-            AxMap1.set_ShapePointColor(MapPrefs.hndCities, iLoop, Convert.ToUInt32(RGB(CityLabelFontBG, CityLabelFontBG, CityLabelFontBG)))
+            AxMap1.set_ShapePointColor(MapPrefs.hndCities, iLoop, Convert.ToUInt32(RGB(CityShade, CityShade, CityShade)))
         Next iLoop
 
     End Sub
@@ -143,7 +143,7 @@ Partial Public Class main
         End If
 
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadData()
         Dim red As Int32
         Dim newColorStr As String
@@ -237,7 +237,7 @@ Partial Public Class main
         Dim ShapeArray(maxrows) As MapWinGIS.Point
         Dim w As Shape = New ShapeClass
         Dim dLoop As Double = 0.2
-        Dim strInjury As String
+        Dim strDetails As String
         Try
             ' Longitudes are read as positive numbers and negated wherever they are drawn. The
             ' list entry adds the minus sign as text.
@@ -407,19 +407,19 @@ Partial Public Class main
         ' were read before it.
         lstTornados.Items.Add(StateNamesList(iState) & ": " & iMonth & "/" & iDay & "/" & iYear & " " & dLat & ",-" & dLon, False)
 
-        strInjury = "Location: " & dLat & "," & dLon & vbCrLf
+        strDetails = "Location: " & dLat & "," & dLon & vbCrLf
 
-        strInjury += "Lift off: " & dSpLat & "," & dSpLon & vbCrLf
-        strInjury += "Date: " & iMonth & "/" & iDay & "/" & iYear & vbCrLf
-        strInjury += "State: " & StateNamesList(iState) & vbCrLf
-        strInjury += "Force: " & iScale & vbCrLf
-        strInjury += "Injuries: " & iInjury & vbCrLf
-        strInjury += "Death: " & iFatal & vbCrLf
-        strInjury += "Damage: " & iDamage & vbCrLf
-        txtCurrentTornado.Text = strInjury
-        Dim helone As Date
-        helone = DateSerial(iYear, iMonth, iDay)
-        ctrlWidth.AddBoldedDate(helone)
+        strDetails += "Lift off: " & dSpLat & "," & dSpLon & vbCrLf
+        strDetails += "Date: " & iMonth & "/" & iDay & "/" & iYear & vbCrLf
+        strDetails += "State: " & StateNamesList(iState) & vbCrLf
+        strDetails += "Force: " & iScale & vbCrLf
+        strDetails += "Injuries: " & iInjury & vbCrLf
+        strDetails += "Death: " & iFatal & vbCrLf
+        strDetails += "Damage: " & iDamage & vbCrLf
+        txtCurrentTornado.Text = strDetails
+        Dim tornadoDate As Date
+        tornadoDate = DateSerial(iYear, iMonth, iDay)
+        calTornadoDates.AddBoldedDate(tornadoDate)
         ' intRow advances even after an error, so a bad row never stalls the pass.
         intRow += 1
     End Function

@@ -31,7 +31,7 @@ Partial Public Class main
 
       
         Dim SaveDialog As New SaveFileDialog
-        Dim strImageName As String
+        Dim strImageExtension As String
         Dim strImageType As System.Drawing.Imaging.ImageFormat
 
         'BitBlt is the GDI call that copies one bit map to another. 
@@ -49,8 +49,8 @@ Partial Public Class main
         If SaveDialog.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         ' The extension is compared in lower case, so ".PNG" or ".Ico" is matched too.
-        strImageName = System.IO.Path.GetExtension(SaveDialog.FileName).ToLower()
-        Select Case strImageName
+        strImageExtension = System.IO.Path.GetExtension(SaveDialog.FileName).ToLower()
+        Select Case strImageExtension
             Case ".bmp"
                 strImageType = System.Drawing.Imaging.ImageFormat.Bmp
             Case ".emf"
@@ -129,7 +129,7 @@ Partial Public Class main
         Me.lstTornados.Items.Clear()
     End Sub
 
-    Private Sub ViewTop10ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewTop10ToolStripMenuItem.Click
+    Private Sub ViewTop50ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewTop50ToolStripMenuItem.Click
 
     End Sub
 
@@ -291,16 +291,12 @@ Partial Public Class main
 #End Region
 #Region "Tornado Path"
 
-    Private Sub chkWidth_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.CheckedChanged
-
-    End Sub
-
     ''' <summary>
     ''' This handler follows CheckedChanged, so setting chkWidth.Checked in code, as
-    ''' WidestToolStripMenuItem_Click does, sets MapPrefs.ShowWidth too. chkLength_Click works the
-    ''' same way for MapPrefs.showLength.
+    ''' WidestToolStripMenuItem_Click does, sets MapPrefs.ShowWidth too. chkLength_CheckedChanged
+    ''' works the same way for MapPrefs.showLength.
     ''' </summary>
-    Private Sub chkWidth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.CheckedChanged
+    Private Sub chkWidth_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWidth.CheckedChanged
         MapPrefs.ShowWidth = Me.chkWidth.Checked
 
     End Sub
@@ -328,7 +324,7 @@ Partial Public Class main
 
     End Sub
 
-    Private Sub chkLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLength.CheckedChanged
+    Private Sub chkLength_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLength.CheckedChanged
         MapPrefs.showLength = chkLength.Checked
 
     End Sub
@@ -386,7 +382,7 @@ Partial Public Class main
         Dim StLon As Double
         Dim EndLat As Double
         Dim EndLon As Double
-        Dim S1, Val As String
+        Dim strDetails, Val As String
         Dim X1, X2 As Double
         Dim Damage As Integer
         Dim injuries As Integer
@@ -401,8 +397,8 @@ Partial Public Class main
         Dim Length As Integer
         Dim tX As Double
         Dim tY As Double
-        ' If any read below fails, including Ind = -1 after the selection is cleared, S1 stays
-        ' Nothing and the text box is emptied.
+        ' If any read below fails, including Ind = -1 after the selection is cleared, strDetails
+        ' stays Nothing and the text box is emptied.
         Try
             StLat = ds.Tables("Tornado").Rows(Ind)("StLat")
             StLon = ds.Tables("Tornado").Rows(Ind)("StLon")
@@ -428,30 +424,30 @@ Partial Public Class main
             AxMap1.ProjToPixel(StLon * -1, StLat, tX, tY)
 
 
-            S1 = "Location: " & StLat & ",-" & StLon & ControlChars.CrLf
-            S1 += "Lift off: " & EndLat & "," & EndLon & ControlChars.CrLf
-            S1 += "Date: " & Month & "/" & Day & "/" & Year & ControlChars.CrLf
+            strDetails = "Location: " & StLat & ",-" & StLon & ControlChars.CrLf
+            strDetails += "Lift off: " & EndLat & "," & EndLon & ControlChars.CrLf
+            strDetails += "Date: " & Month & "/" & Day & "/" & Year & ControlChars.CrLf
             ' State is used directly as an index into Lookup.StateNamesList.
-            S1 += "State: " & Lookup.StateNamesList(State) & ControlChars.CrLf
-            S1 += "Force: " & FScale & ControlChars.CrLf
-            S1 += "Injuries: " & injuries & ControlChars.CrLf
-            S1 += "Death: " & Fatalities & ControlChars.CrLf
+            strDetails += "State: " & Lookup.StateNamesList(State) & ControlChars.CrLf
+            strDetails += "Force: " & FScale & ControlChars.CrLf
+            strDetails += "Injuries: " & injuries & ControlChars.CrLf
+            strDetails += "Death: " & Fatalities & ControlChars.CrLf
             ' Damage 9 is the top class and has no upper bound. Any lower class shows its range as
             ' the low end of its own class up to the low end of the next one, so Damage 3 shows
             ' DamageLowEnd(3) to DamageLowEnd(4). DamageLowEnd must therefore hold indexes up to
             ' 9.
             If Damage <> 9 Then
-                S1 += "Damage: $" & Lookup.DamageLowEnd(Damage) & "- $" & Lookup.DamageLowEnd(Damage + 1) & ControlChars.CrLf
+                strDetails += "Damage: $" & Lookup.DamageLowEnd(Damage) & "- $" & Lookup.DamageLowEnd(Damage + 1) & ControlChars.CrLf
             Else
-                S1 += "Damage: > $" & Lookup.DamageLowEnd(Damage) & "-" & ControlChars.CrLf
+                strDetails += "Damage: > $" & Lookup.DamageLowEnd(Damage) & "-" & ControlChars.CrLf
             End If
-            S1 += "Width: " & Width & ControlChars.CrLf
-            S1 += "Length: " & Length & ControlChars.CrLf
+            strDetails += "Width: " & Width & ControlChars.CrLf
+            strDetails += "Length: " & Length & ControlChars.CrLf
 
         Catch
 
         End Try
-        txtCurrentTornado.Text = S1
+        txtCurrentTornado.Text = strDetails
         Ind = lstTornados.SelectedIndex
         ' SelectedIndex is -1 when nothing is selected, for example after the list is cleared.
         If Ind < 0 Then Exit Sub
@@ -757,7 +753,7 @@ Partial Public Class main
     End Sub
 #End Region
 
-    Private Sub OrderByMonthToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderByMonthToolStripMenuItem.Click
+    Private Sub OrderByDimensionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderByDimensionsToolStripMenuItem.Click
 
     End Sub
 #Region "Width, Length"

@@ -412,7 +412,7 @@ Partial Public Class main
 
     End Sub
 
-    Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkCityThreashold.Scroll
+    Private Sub trkCityThreashold_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkCityThreashold.Scroll
 
         Dim ch, j As Integer
         lblCityPop.Text = "(" & trkCityThreashold.Value & ")"
@@ -567,7 +567,7 @@ Partial Public Class main
         SetCountyPop()
     End Sub
 
-    Private Sub TrackBar1_Scroll_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
+    Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
         Me.lblFatals.Text = "(/" & Me.TrackBar1.Value & ")"
         MapPrefs.DeathIntensity = Me.TrackBar1.Value
 

@@ -7,7 +7,7 @@ Partial Class main
     Friend WithEvents chkCityNames As System.Windows.Forms.CheckBox
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-    Friend WithEvents ctrlWidth As System.Windows.Forms.MonthCalendar
+    Friend WithEvents calTornadoDates As System.Windows.Forms.MonthCalendar
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Button9 As System.Windows.Forms.Button
@@ -51,7 +51,7 @@ Partial Class main
     Friend WithEvents chkBoxFArea As System.Windows.Forms.CheckBox
     Friend WithEvents btnFAreaColor As System.Windows.Forms.Button
     Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
-    Friend WithEvents ViewTop10ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewTop50ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FatalatiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InjuriesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DamageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -25,7 +25,7 @@ Partial Public Class main
     Friend WithEvents OrderByForceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OrderByInjuriesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OrderByDeathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OrderByMonthToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderByDimensionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents YearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CompleteDateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DescendingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -104,7 +104,7 @@ Partial Public Class main
     ''' Marshal.GetLastWin32Error does not report why a call failed.
     ''' </summary>
     <DllImport("gdi32.dll")> _
-    Private Shared Function BitBlt(ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal _nYDest As Integer, _
+    Private Shared Function BitBlt(ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, _
         ByVal nWidth As Integer, ByVal nHeight As Integer, _
         ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, _
         ByVal dwRop As Integer) As System.Boolean

@@ -14,7 +14,7 @@ Public Class QueryTests
             Assert.Equal(1, frm.lstTornados.Items.Count)
             Assert.Equal("1", frm.txtTornadoTotal.Text)
             Assert.True(Window.ShowsNear(frm, -94.9, 36.95, 255, 156, 42))
-            Assert.Contains(New Date(2008, 5, 10), frm.ctrlWidth.BoldedDates)
+            Assert.Contains(New Date(2008, 5, 10), frm.calTornadoDates.BoldedDates)
 
             Window.Retrieve(frm, 1950, 2010)
             Assert.Equal(16, frm.lstTornados.Items.Count)
