@@ -306,7 +306,6 @@ Public Class clsTarget
     Public Function PixelRadius(ByVal CircleIndex As Integer) As Double
 
         Dim X1, Y1, Y2 As Double
-        Dim RadiusInMapUnits As Double
 
         With m_circles(CircleIndex)
 

@@ -9,12 +9,9 @@ Partial Public Class main
         ' This function reads in the text file and fills a collection 
         ' of objects (type Tornado) 
 
-        Dim x As Integer = 0
-        Dim a As Object
         Dim Line As String
 
         Dim LineValues() As String 'Will contain one line from the tornado file, split up
-        Dim delimStr As String = ","   ' What character are we looking to split on
 
 
 
@@ -76,14 +73,12 @@ Partial Public Class main
                 oTornado = New TornadoInstance
             End Try
 
-
-            x = x + 1
         Loop Until Line Is Nothing
         objReader.Close()
 
         EditShapeFile()
 
-        Return a
+        Return Nothing
 
     End Function
 
@@ -182,7 +177,6 @@ Partial Public Class main
     Private Sub Pulldata(ByVal sql As String)
         'connection string and connection variable
         Dim oleConnection As New OleDbConnection
-        Dim bConnectionState As Boolean = False
 
 
         'set the connection string
@@ -222,7 +216,6 @@ Partial Public Class main
         Dim FScalesql As String = ""
         Dim startAddingORS As Integer = 0
         Dim started As Boolean = False
-        Dim StartedFscale As Boolean = False
 
         ' -1 marks an intensity that is not selected.
         iFScaletoDisplay(0) = -1

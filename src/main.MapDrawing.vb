@@ -7,9 +7,6 @@ Partial Public Class main
     ''' states and cities start visible.
     ''' </summary>
     Private Sub LoadData()
-        Dim objColor As Object
-        objColor = Convert.ToUInt32(RGB(255, 0, 0))
-
         sfWorld.Open("C:\tornado\shapefiles\States.shp", Nothing)
         sfCities.Open("C:\tornado\shapefiles\cities.shp", Nothing)
         sfCounties.Open("C:\tornado\shapefiles\counties.shp", Nothing)
@@ -34,9 +31,7 @@ Partial Public Class main
 
     End Sub
     Private Sub SetCityLabels()
-        Dim city() As Char
         Dim Intensity As Integer
-        Dim CityLabelFontSize As Short
         Dim CityLabelFontColor As UInteger
         Dim CityShade As UInteger
         Dim iLoop As Integer
@@ -45,7 +40,6 @@ Partial Public Class main
 
         CityLabelFontColor = Convert.ToUInt32(RGB(255, 255, 255))
         CityShade = 0
-        CityLabelFontSize = 2
         AxMap1.UseLabelCollision(MapPrefs.hndCities) = True
         For iLoop = 0 To sfCities.NumShapes - 1
             ' Cell 8 divided by CityIntensity gives the grey shade of the city point. For example,
@@ -100,8 +94,6 @@ Partial Public Class main
         arColor(1) = 0
         arColor(2) = 0
 
-        Dim CountyNameFontSize As Short = 2
-
         If UserQ.ShowCountyPop Then
             For iLoop As Integer = 0 To sfCounties.NumShapes - 1
                 ctyName = CStr(sfCounties.CellValue(0, iLoop))
@@ -145,12 +137,7 @@ Partial Public Class main
     End Sub
     Private Sub main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadData()
-        Dim red As Int32
-        Dim newColorStr As String
-        newColorStr = CStr(Color.FromArgb(MapPrefs.MapColor(0), MapPrefs.MapColor(1), MapPrefs.MapColor(2)).ToArgb())
-        red = CInt(newColorStr)
-
-        btnMapColor.BackColor = Color.FromArgb(red)
+        btnMapColor.BackColor = Color.FromArgb(MapPrefs.MapColor(0), MapPrefs.MapColor(1), MapPrefs.MapColor(2))
 
         init()
         targ = New clsTarget
@@ -226,16 +213,11 @@ Partial Public Class main
     Private Function showTornado()
         Dim iWidth As Integer
 
-        Dim sName As String
-        Dim mScale As Single = 1.0
         Dim iFatal As Integer
         Dim dLat, dLon, dSpLat, dSpLon, dFArea As Double
         Dim iScale, iYear As Integer
         Dim iMonth, iDay, iInjury, iState, iLength As Integer
         Dim iDamage As Integer
-        Dim TornadoSF As Shapefile = New ShapefileClass
-        Dim ShapeArray(maxrows) As MapWinGIS.Point
-        Dim w As Shape = New ShapeClass
         Dim dLoop As Double = 0.2
         Dim strDetails As String
         Try
@@ -260,12 +242,9 @@ Partial Public Class main
 
             Dim x As Double
             Dim y As Double
-            Dim x1 As Double
-            Dim y1 As Double
             AxMap1.ProjToPixel(dLon * -1, dLat, x, y)
 
             Dim tColor As UInteger
-            Dim fvalue As Double
 
             ' Month 1 to 12 maps to index 0 to 11. Only tornadoes in a shown month are drawn or
             ' counted, and they are counted even when their F-scale is hidden.
@@ -280,7 +259,7 @@ Partial Public Class main
                 UserQ.SumDeaths = UserQ.SumDeaths + iFatal
                 ' The total adds Lookup.DamageLowEnd of the damage value rather than the value
                 ' itself, while the details show the raw value.
-                UserQ.SumDamage = UserQ.SumDamage + Lookup.DamageLowEnd(CInt(iDamage))
+                UserQ.SumDamage = UserQ.SumDamage + Lookup.DamageLowEnd(iDamage)
                 If MapPrefs.ShowForces(iScale) Then
                     If MapPrefs.ShowTornadoPaths Then
                         ' A lift-off point with zero or negative latitude or longitude counts as
@@ -295,7 +274,6 @@ Partial Public Class main
                         AxMap1.DrawPointEx(MapPrefs.hndDrawTornadoPath, dSpLon * -1, dSpLat, iScale, Convert.ToUInt32(RGB(0, 255, 0)))
                     End If
                     If MapPrefs.ShowTornado Then
-                        fvalue = Math.Abs(x + x1 - y + y1) / 50
                         Dim bRedo As Boolean = False
                         ' The radius grows with the gap between the two coordinate sums. Start
                         ' (35, 97) and end (35.2, 96.6) differ by 0.2, so at ZoomPercent 50 the

@@ -92,7 +92,7 @@ Partial Public Class main
         ' colour as its own display.
         GetRGB(ACol, MapPrefs.MapFAreaColor)
 
-        Me.btnFAreaColor.BackColor() = ACol
+        Me.btnFAreaColor.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -190,13 +190,8 @@ Partial Public Class main
         Dim MyConnection As OleDbConnection
         MyConnection = New OleDbConnection
         Dim MyCommand As OleDbDataAdapter
-        Dim DR As Data.OleDb.OleDbDataReader
         Dim Count As Integer
-        Dim Limit As Integer
-        Dim Row As DataRow
         Dim MySqlStr As String
-        Dim GotError As Boolean = False
-        GotError = False
         ' The data file path is fixed, and the Jet 4.0 provider exists only for 32-bit processes,
         ' so the program must run as x86.
         MyConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=c:\tornado\tornado.mdb"
@@ -233,8 +228,7 @@ Partial Public Class main
 
         MyCommand.Dispose()
 
-        Limit = Count
-        MsgBox(CStr(Limit) & " have been added to to your tornado file")
+        MsgBox(CStr(Count) & " have been added to to your tornado file")
 
         MyConnection.Close()
 
@@ -542,7 +536,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth0.BackColor)
         GetRGB(ACol, MapPrefs.Month0Color)
 
-        Me.btnMonth0.BackColor() = ACol
+        Me.btnMonth0.BackColor = ACol
 
         ' RGB packs the channels as R + G*256 + B*65536, so red (255,0,0) gives 255 and blue
         ' (0,0,255) gives 16711680. Indexes 0, 1 and 2 of Month0Color are red, green and blue.
@@ -556,7 +550,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth1.BackColor)
         GetRGB(ACol, MapPrefs.Month1Color)
 
-        Me.btnMonth1.BackColor() = ACol
+        Me.btnMonth1.BackColor = ACol
         SetAllColors()
     End Sub
 
@@ -567,7 +561,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth2.BackColor)
         GetRGB(ACol, MapPrefs.Month2Color)
 
-        Me.btnMonth2.BackColor() = ACol
+        Me.btnMonth2.BackColor = ACol
         SetAllColors()
 
 
@@ -580,7 +574,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth3.BackColor)
         GetRGB(ACol, MapPrefs.Month3Color)
 
-        Me.btnMonth3.BackColor() = ACol
+        Me.btnMonth3.BackColor = ACol
         SetAllColors()
 
 
@@ -593,7 +587,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth4.BackColor)
         GetRGB(ACol, MapPrefs.Month4Color)
 
-        Me.btnMonth4.BackColor() = ACol
+        Me.btnMonth4.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -605,7 +599,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth5.BackColor)
         GetRGB(ACol, MapPrefs.Month5Color)
 
-        Me.btnMonth5.BackColor() = ACol
+        Me.btnMonth5.BackColor = ACol
         SetAllColors()
     End Sub
 
@@ -616,7 +610,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth6.BackColor)
         GetRGB(ACol, MapPrefs.Month6Color)
 
-        Me.btnMonth6.BackColor() = ACol
+        Me.btnMonth6.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -628,7 +622,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth7.BackColor)
         GetRGB(ACol, MapPrefs.Month7Color)
 
-        Me.btnMonth7.BackColor() = ACol
+        Me.btnMonth7.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -640,7 +634,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth8.BackColor)
         GetRGB(ACol, MapPrefs.Month8Color)
 
-        Me.btnMonth8.BackColor() = ACol
+        Me.btnMonth8.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -652,7 +646,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth9.BackColor)
         GetRGB(ACol, MapPrefs.Month9Color)
 
-        Me.btnMonth9.BackColor() = ACol
+        Me.btnMonth9.BackColor = ACol
         SetAllColors()
     End Sub
 
@@ -663,7 +657,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth10.BackColor)
         GetRGB(ACol, MapPrefs.Month10Color)
 
-        Me.btnMonth10.BackColor() = ACol
+        Me.btnMonth10.BackColor = ACol
         SetAllColors()
 
     End Sub
@@ -675,7 +669,7 @@ Partial Public Class main
         ACol = getColor(Me.btnMonth11.BackColor)
         GetRGB(ACol, MapPrefs.Month11Color)
 
-        Me.btnMonth11.BackColor() = ACol
+        Me.btnMonth11.BackColor = ACol
         SetAllColors()
     End Sub
 #End Region

@@ -164,47 +164,35 @@ Partial Public Class main
 
     End Sub
 
-    Private Sub FindNearestTornado(ByVal intLocX As Double, ByVal intLocY As Double, Optional ByVal intLocX2 As Double = 0, Optional ByVal intLocY2 As Double = 0)
+    Private Sub FindNearestTornado(ByVal dblLocX As Double, ByVal dblLocY As Double, Optional ByVal dblLocX2 As Double = 0, Optional ByVal dblLocY2 As Double = 0)
 
 
         Dim connection As New OleDbConnection
-        Dim dr As OleDbDataReader
         Dim dscmd As OleDbDataAdapter
         Dim sdApp As DataSet = New DataSet
         Dim th As Integer
-        Dim current_selection As Integer
-        Dim FirstMove As Boolean = False
 
 
-        Dim intYear, intDate, intState, intCounty As Integer
-        Dim dblStartLat, dblStartLng, dblDestLat, dblDestLon As Double
-        Dim strID, strName, strType, State, Fscale, Injuries, Fatalities, StartTime As Integer
-        Dim Width, Length, EndLat, EndLng, Damage As Integer
+        Dim intYear, intDate As Integer
+        Dim dblStartLat, dblStartLng As Double
+        Dim Fscale, Injuries, Fatalities As Integer
+        Dim Damage As Integer
 
-        Dim dblDestX, dblDestY, dblStartX, dblStartY, SpLat, SpLon As Double
+        Dim intMonth, intState As Integer
+        Dim sqltext As String
 
-        Dim intMonth3, Spad, Epad, intDay3, intState3, pHeight, pWidth As Integer
-        Dim strThreat2, strTornado, strLaunch, strExpire, strSignif As String
-        Dim strSQL As String, sqltext As String, myarray(), myarray2() As String
-
-        Dim intHeight, intWidth, intScreenx, intScreeny, lngColor As Integer
-        Dim intImgHeight, intImgWidth As Integer
         Dim strBuffer As String = ""
 
-        current_selection = 0
-        intScreenx = intLocX
-        intScreeny = intLocY
         ' PixelToProj's results are kept as they are, so a box smaller than a degree selects
         ' what lies inside it. The SQL and the "Location" line use these values.
         Dim locX, locY, locX2, locY2, locX3, locY3 As Double
-        AxMap1.PixelToProj(intLocX, intLocY, locX, locY)
+        AxMap1.PixelToProj(dblLocX, dblLocY, locX, locY)
 
-        AxMap1.PixelToProj(intLocX2, intLocY2, locX2, locY2)
+        AxMap1.PixelToProj(dblLocX2, dblLocY2, locX2, locY2)
         sdApp.Clear()
         ' Get Projections for current preview locations
-        AxMap1.PixelToProj(intLocX, intLocY, locX3, locY3)
+        AxMap1.PixelToProj(dblLocX, dblLocY, locX3, locY3)
         'write it using these projections
-        Dim ExtentsLeft, ExtentsTop, ExtentsRight, ExtentsBottom As Double
 
         ' i think the output needs to be negative longitude
         locX = locX * -1
@@ -242,25 +230,25 @@ Partial Public Class main
             Injuries = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Injuries"))
             Fatalities = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Fatalities"))
             intDate = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Day"))
-            intMonth3 = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Month"))
+            intMonth = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Month"))
             intYear = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Year"))
-            intState3 = CInt(sdApp.Tables("Tornado").Rows(loopindex)("State"))
+            intState = CInt(sdApp.Tables("Tornado").Rows(loopindex)("State"))
             Fscale = CInt(sdApp.Tables("Tornado").Rows(loopindex)("Fscale"))
 
             If th >= 0 Then
                 strBuffer = "Location: " & locY & "," & locX & Chr(10)
                 strBuffer = strBuffer & "Lift off: " & dblStartLat & "," & dblStartLng & Chr(10)
-                strBuffer = strBuffer & "Date: " & intMonth3 & "/" & intDate & "/" & intYear & Chr(10)
+                strBuffer = strBuffer & "Date: " & intMonth & "/" & intDate & "/" & intYear & Chr(10)
                 ' The State column is used as an index into StateNamesList, so it must lie within
                 ' the list's bounds.
-                strBuffer = strBuffer + "State: " + StateNamesList(intState3) + Chr(10)
+                strBuffer = strBuffer + "State: " + StateNamesList(intState) + Chr(10)
                 strBuffer = strBuffer & "Force: " & Fscale & Chr(10)
                 strBuffer = strBuffer & "Injuries: " & Injuries & Chr(10)
                 strBuffer = strBuffer & "Death: " & Fatalities & Chr(10)
                 strBuffer = strBuffer & "Damage: " & Damage & Chr(10)
                 ' Each matching row opens its own modal message box, one after another, so a large
                 ' box gives a long run of dialogs.
-                MsgBox(strBuffer, MsgBoxStyle.Information, "Date: " & intMonth3 & "/" & intDate & "/" & intYear)
+                MsgBox(strBuffer, MsgBoxStyle.Information, "Date: " & intMonth & "/" & intDate & "/" & intYear)
             End If
         Next
 
@@ -561,7 +549,6 @@ Partial Public Class main
     End Sub
 
     Private Sub trkCountyThreashold_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkCountyThreashold.Scroll
-        Dim ch, j As Integer
         lblCountyPop.Text = "(" & trkCountyThreashold.Value & ")"
         MapPrefs.CountyIntensity = trkCountyThreashold.Value
         SetCountyPop()

@@ -74,7 +74,4 @@ Namespace Global.System.Data.OleDb
         End Sub
     End Class
 
-    Public Class OleDbDataReader
-    End Class
-
 End Namespace
