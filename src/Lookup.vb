@@ -281,33 +281,33 @@ Module Lookup
     ''' These values are never negative, so they fit UInt32. Must run before intColors is read.
     ''' </summary>
     Public Sub SetupDomaincolors()
-        intColors(0) = RGB(192, 51, 51) 'red
-        intColors(1) = RGB(239, 129, 55) 'orange 
-        intColors(2) = RGB(239, 233, 55) 'greenish yellow
-        intColors(3) = RGB(94, 239, 55) ' green 
-        intColors(5) = RGB(0, 0, 0) 'black
-        intColors(15) = RGB(7, 174, 23) 'dark green
-        intColors(14) = RGB(192, 234, 252) 'pale blue 
-        intColors(10) = RGB(2, 119, 57) ' pale green
-        intColors(11) = RGB(192, 244, 198)  ' pale
-        intColors(18) = RGB(220, 223, 221) ' pale grey
-        intColors(7) = RGB(78, 79, 78) 'dark grey
-        intColors(6) = RGB(204, 204, 204) 'grey
-        intColors(17) = RGB(207, 209, 208)   'light gray
-        intColors(16) = RGB(81, 82, 81) 'very dark grey 
-        intColors(9) = RGB(153, 3, 52) 'deep red 
-        intColors(8) = RGB(243, 128, 166)   'red 
-        intColors(4) = RGB(255, 255, 255)  'white
-        intColors(13) = RGB(178, 183, 97) 'darker yellow
-        intColors(12) = RGB(244, 248, 187) 'yellow 
-        intColors(19) = RGB(50, 50, 255)
-        intColors(20) = RGB(0, 0, 255)
-        intColors(26) = RGB(153, 150, 150)
-        intColors(25) = RGB(1, 164, 109)
-        intColors(24) = RGB(50, 128, 192)
-        intColors(23) = RGB(244, 215, 1)
-        intColors(22) = RGB(255, 156, 42)
-        intColors(21) = RGB(236, 62, 64)
+        intColors(MapColors.RedIntense) = RGB(192, 51, 51) 'red
+        intColors(MapColors.RedLessIntense) = RGB(239, 129, 55) 'orange 
+        intColors(MapColors.YellowLess) = RGB(239, 233, 55) 'greenish yellow
+        intColors(MapColors.GreenLess) = RGB(94, 239, 55) ' green 
+        intColors(MapColors.Black) = RGB(0, 0, 0) 'black
+        intColors(MapColors.BlueLake) = RGB(7, 174, 23) 'dark green
+        intColors(MapColors.BlueWater) = RGB(192, 234, 252) 'pale blue 
+        intColors(MapColors.GreenDark) = RGB(2, 119, 57) ' pale green
+        intColors(MapColors.GreenLight) = RGB(192, 244, 198)  ' pale
+        intColors(MapColors.GreyCounty) = RGB(220, 223, 221) ' pale grey
+        intColors(MapColors.GreyDark) = RGB(78, 79, 78) 'dark grey
+        intColors(MapColors.GreyLight) = RGB(204, 204, 204) 'grey
+        intColors(MapColors.GreyPath) = RGB(207, 209, 208)   'light gray
+        intColors(MapColors.GreyRoad) = RGB(81, 82, 81) 'very dark grey 
+        intColors(MapColors.RedDark) = RGB(153, 3, 52) 'deep red 
+        intColors(MapColors.RedLight) = RGB(243, 128, 166)   'red 
+        intColors(MapColors.White) = RGB(255, 255, 255)  'white
+        intColors(MapColors.YellowDark) = RGB(178, 183, 97) 'darker yellow
+        intColors(MapColors.YellowLight) = RGB(244, 248, 187) 'yellow 
+        intColors(MapColors.BlueDark) = RGB(50, 50, 255)
+        intColors(MapColors.BlueLight) = RGB(0, 0, 255)
+        intColors(MapColors.WarningGrey) = RGB(153, 150, 150)
+        intColors(MapColors.WarningGreen) = RGB(1, 164, 109)
+        intColors(MapColors.WarningBlue) = RGB(50, 128, 192)
+        intColors(MapColors.WarningYellow) = RGB(244, 215, 1)
+        intColors(MapColors.WarningOrange) = RGB(255, 156, 42)
+        intColors(MapColors.WarningRed) = RGB(236, 62, 64)
     End Sub
 
 End Module

@@ -321,7 +321,7 @@ Partial Public Class main
         UserQ.SumDamage = 0
         ' showTornado shows row intRow and moves intRow on to the next one, so a step back passes
         ' over the row just shown.
-        If direction <> 0 Then
+        If direction <> EnumPlayDirection.Forward Then
             intRow = intRow - 2
         End If
 

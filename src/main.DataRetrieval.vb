@@ -340,7 +340,7 @@ Partial Public Class main
         ' Starting at row 0 makes the replay begin at the first selected tornado.
         intRow = 0
         lstTornados.Items.Clear()
-        intDirection = 0
+        intDirection = EnumPlayDirection.Forward
         anim_timer.Start()
 
     End Sub

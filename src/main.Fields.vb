@@ -29,7 +29,7 @@ Partial Public Class main
     Public MapPrefs As New MapSettings
 
     ' direction of travel of tour
-    Public intDirection As Int16 = 0
+    Public intDirection As Int16 = EnumPlayDirection.Forward
 
     ' array of colors to be used for the fujita colors
     Public fColorArray(5) As Integer

@@ -414,14 +414,14 @@ Partial Public Class main
         MapPrefs.hndDrawDamage = AxMap1.NewDrawing(tkDrawReferenceList.dlSpatiallyReferencedList)
         MapPrefs.hndDrawInjury = AxMap1.NewDrawing(tkDrawReferenceList.dlSpatiallyReferencedList)
         MapPrefs.hndDrawFatals = AxMap1.NewDrawing(tkDrawReferenceList.dlSpatiallyReferencedList)
-        ' F0 takes intColors(26), down to F5 taking intColors(21). DateColorArray has 13 entries,
-        ' but months use only 0 to 11, which take the colours of the month buttons.
-        fColorArray(0) = Lookup.intColors(26)
-        fColorArray(1) = Lookup.intColors(25)
-        fColorArray(2) = Lookup.intColors(24)
-        fColorArray(3) = Lookup.intColors(23)
-        fColorArray(4) = Lookup.intColors(22)
-        fColorArray(5) = Lookup.intColors(21)
+        ' F0 takes the WarningGrey colour, down to F5 taking WarningRed. DateColorArray has 13
+        ' entries, but months use only 0 to 11, which take the colours of the month buttons.
+        fColorArray(0) = Lookup.intColors(MapColors.WarningGrey)
+        fColorArray(1) = Lookup.intColors(MapColors.WarningGreen)
+        fColorArray(2) = Lookup.intColors(MapColors.WarningBlue)
+        fColorArray(3) = Lookup.intColors(MapColors.WarningYellow)
+        fColorArray(4) = Lookup.intColors(MapColors.WarningOrange)
+        fColorArray(5) = Lookup.intColors(MapColors.WarningRed)
         DateColorArray(0) = System.Convert.ToUInt32(RGB(MapPrefs.Month0Color(0), MapPrefs.Month0Color(1), MapPrefs.Month0Color(2)))
         DateColorArray(1) = System.Convert.ToUInt32(RGB(MapPrefs.Month1Color(0), MapPrefs.Month1Color(1), MapPrefs.Month1Color(2)))
         DateColorArray(2) = System.Convert.ToUInt32(RGB(MapPrefs.Month2Color(0), MapPrefs.Month2Color(1), MapPrefs.Month2Color(2)))
@@ -434,7 +434,7 @@ Partial Public Class main
         DateColorArray(9) = System.Convert.ToUInt32(RGB(MapPrefs.Month9Color(0), MapPrefs.Month9Color(1), MapPrefs.Month9Color(2)))
         DateColorArray(10) = System.Convert.ToUInt32(RGB(MapPrefs.Month10Color(0), MapPrefs.Month10Color(1), MapPrefs.Month10Color(2)))
         DateColorArray(11) = System.Convert.ToUInt32(RGB(MapPrefs.Month11Color(0), MapPrefs.Month11Color(1), MapPrefs.Month11Color(2)))
-        DateColorArray(12) = Lookup.intColors(20)
+        DateColorArray(12) = Lookup.intColors(MapColors.BlueLight)
 
         'want to loop through all tornados chosen.
         Me.Cursor = Cursors.WaitCursor

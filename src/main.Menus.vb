@@ -35,7 +35,7 @@ Partial Public Class main
         Dim strImageType As System.Drawing.Imaging.ImageFormat
 
         'BitBlt is the GDI call that copies one bit map to another. 
-        BitBlt(hdc2, 0, 0, Me.AxMap1.ClientRectangle.Width, Me.AxMap1.ClientRectangle.Height, hdc1, 0, 0, 13369376)
+        BitBlt(hdc2, 0, 0, Me.AxMap1.ClientRectangle.Width, Me.AxMap1.ClientRectangle.Height, hdc1, 0, 0, CopyPixelOperation.SourceCopy)
 
         ' Each HDC must be released before its Graphics is used again or disposed, because GDI+
         ' raises an error on a Graphics whose HDC is still out.

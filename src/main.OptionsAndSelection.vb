@@ -136,18 +136,17 @@ Partial Public Class main
         ' Stop resets the rate to 1000 and the direction to forward, while Pause keeps both, so
         ' Forward or Reverse after Pause resumes at the same rate.
         intAnimRate = 1000
-        intDirection = 0
+        intDirection = EnumPlayDirection.Forward
         anim_timer.Stop()
     End Sub
 
     Private Sub btnReverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReverse.Click
-        ' Direction 1 runs the animation backwards and 0 runs it forwards.
-        intDirection = 1
+        intDirection = EnumPlayDirection.Reverse
         anim_timer.Start()
     End Sub
 
     Private Sub btnForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForward.Click
-        intDirection = 0
+        intDirection = EnumPlayDirection.Forward
         anim_timer.Start()
 
     End Sub
