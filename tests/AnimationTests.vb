@@ -4,7 +4,7 @@
 Public Class AnimationTests
 
     <Fact>
-    Public Sub J5_PlayStepsForwardFromTheFirstRowAndBack()
+    Public Sub PlayStepsForwardFromTheFirstRowAndBack()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 2003)
             frm.TrackBar3.Value = 10000
@@ -51,7 +51,7 @@ Public Class AnimationTests
     End Sub
 
     <Fact>
-    Public Sub J6_TourCentresTheMapOnTheTornado()
+    Public Sub TourCentresTheMapOnTheTornado()
         Using frm = Window.Open()
             frm.TabControl1.SelectedTab = frm.TornadHistory
             ' Before any retrieve there is nothing to tour.

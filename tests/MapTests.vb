@@ -10,7 +10,7 @@ Public Class MapTests
     End Function
 
     <Fact>
-    Public Sub J11_ZoomInZoomOutPanAndFullExtent()
+    Public Sub ZoomInZoomOutPanAndFullExtent()
         Using frm = Window.Open()
             Dim full As Double = Width(frm)
             frm.btnZoomIn.PerformClick()
@@ -36,7 +36,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J12_LayerBoxesShowAndHideTheLayers()
+    Public Sub LayerBoxesShowAndHideTheLayers()
         Using frm = Window.Open()
             For Each pair In {Tuple.Create(frm.chkCounties, frm.MapPrefs.hndCounties), Tuple.Create(frm.chkRoads, frm.MapPrefs.hndRoads), Tuple.Create(frm.chkRivers, frm.MapPrefs.hndRivers), Tuple.Create(frm.chkLakes, frm.MapPrefs.hndLakes)}
                 Window.Raise(pair.Item1, "OnClick")
@@ -50,7 +50,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J13_ColourButtonsStoreAndApplyTheChosenColour()
+    Public Sub ColourButtonsStoreAndApplyTheChosenColour()
         Using frm = Window.Open()
             Window.Modal(Sub() frm.btnMapColor.PerformClick(), Window.ChooseColor(Color.FromArgb(0, 0, 128)))
             Assert.Equal({0, 0, 128}, frm.MapPrefs.MapColor)
@@ -95,7 +95,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J14_CityShadingBandsAndNames()
+    Public Sub CityShadingBandsAndNames()
         Using frm = Window.Open()
             frm.TabControl1.SelectedTab = frm.TabPage2
             frm.trkCityThreashold.Value = 100
@@ -118,7 +118,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J15_CountyShadingByPopulationOrPlainAndNames()
+    Public Sub CountyShadingByPopulationOrPlainAndNames()
         Using frm = Window.Open()
             Window.Raise(frm.chkCounties, "OnClick")
             ' Canadian county: 155000 / 1000 = 155, so 204 - 155 = 49.
@@ -151,7 +151,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J17_PictureOfMapIsSavedInTheChosenFormat()
+    Public Sub PictureOfMapIsSavedInTheChosenFormat()
         Using frm = Window.Open()
             For Each pair In {Tuple.Create("map.png", Imaging.ImageFormat.Png), Tuple.Create("map.bmp", Imaging.ImageFormat.Bmp), Tuple.Create("map.jpg", Imaging.ImageFormat.Jpeg)}
                 Dim file As String = Path.Combine(Window.DriveC, "temp", pair.Item1)
@@ -169,7 +169,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J19_ExportWritesTheImportedRecordsAsAPointShapefile()
+    Public Sub ExportWritesTheImportedRecordsAsAPointShapefile()
         Using frm = Window.Open()
             ' Without C:\temp nothing is written and no layer is added: the first imported point
             ' is not drawn.
@@ -193,7 +193,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J20_AboutGivesTheTwoMessages()
+    Public Sub AboutGivesTheTwoMessages()
         Using frm = Window.Open()
             Dim data = Window.Modal(Sub() frm.DataToolStripMenuItem.PerformClick())
             Dim project = Window.Modal(Sub() frm.ProjectToolStripMenuItem.PerformClick())
@@ -203,7 +203,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J22_YearSlidersAndBoxesFollowEachOther()
+    Public Sub YearSlidersAndBoxesFollowEachOther()
         Using frm = Window.Open()
             frm.ctrlStartYear.Value = 1990
             Window.Raise(frm.ctrlStartYear, "OnScroll")
@@ -240,7 +240,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J23_AllStatesCarriesEveryState()
+    Public Sub AllStatesCarriesEveryState()
         Using frm = Window.Open()
             frm.TabControl1.SelectedTab = frm.TabPage2
             frm.TreeView1.Nodes(0).Checked = False
@@ -253,7 +253,7 @@ Public Class MapTests
     End Sub
 
     <Fact>
-    Public Sub J24_TargetCirclesKeepTheirMapPlaceAndSizeAfterAViewChange()
+    Public Sub TargetCirclesKeepTheirMapPlaceAndSizeAfterAViewChange()
         Using frm = Window.Open()
             Dim x, y As Double
             frm.AxMap1.ProjToPixel(-97.5, 35.5, x, y)

@@ -7,7 +7,7 @@ Imports Mono.Data.Sqlite
 Public Class QueryTests
 
     <Fact>
-    Public Sub J2_RetrieveDrawsListsAndTotalsEveryRow()
+    Public Sub RetrieveDrawsListsAndTotalsEveryRow()
         Using frm = Window.Open()
             ' One row: the 2008 Picher F4.
             Window.Retrieve(frm, 2008, 2008)
@@ -67,7 +67,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J3_DisplayRedrawsWithPathsAndMonthColours()
+    Public Sub DisplayRedrawsWithPathsAndMonthColours()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 1999)
             Assert.False(Window.ShowsNear(frm, -97.45, 35.45, 0, 255, 0))
@@ -84,7 +84,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J4_ClearMapRemovesDrawingsAndList()
+    Public Sub ClearMapRemovesDrawingsAndList()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 1999)
             frm.Button2.PerformClick()
@@ -94,7 +94,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J7_Top50ListsInOrderAndTicksTheDisplayBox()
+    Public Sub Top50ListsInOrderAndTicksTheDisplayBox()
         Using frm = Window.Open()
             frm.FatalatiesToolStripMenuItem.PerformClick()
             Assert.True(frm.chkDeath.Checked)
@@ -110,7 +110,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J8_OrderByStateSortsTheNextRetrieve()
+    Public Sub OrderByStateSortsTheNextRetrieve()
         Using frm = Window.Open()
             frm.StateToolStripMenuItem.PerformClick()
             Window.Retrieve(frm, 1950, 2010)
@@ -120,7 +120,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J9_CustomQueryIsUsedByTheNextRetrieve()
+    Public Sub CustomQueryIsUsedByTheNextRetrieve()
         Using frm = Window.Open()
             frm.CustomToolStripMenuItem.PerformClick()
             frm.txtCustomYearStart.Text = "1999"
@@ -172,7 +172,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J10_EventTypeLimitsTheNextRetrieve()
+    Public Sub EventTypeLimitsTheNextRetrieve()
         Using frm = Window.Open()
             frm.lstTornadoType.SelectedIndex = 2
             Window.Retrieve(frm, 1950, 2010)
@@ -181,7 +181,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J16_SelectBoxGivesOneMessagePerTornadoInside()
+    Public Sub SelectBoxGivesOneMessagePerTornadoInside()
         Using frm = Window.Open()
             frm.ToolStripButton1.PerformClick()
             frm.ctrlStartYear.Value = 1999
@@ -198,7 +198,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J18_ImportReadsTheRecordsSkipsABadLineAndInsertsEach()
+    Public Sub ImportReadsTheRecordsSkipsABadLineAndInsertsEach()
         Using frm = Window.Open()
             Dim messages = Window.Import(frm)
             Assert.Equal({"Select * from Tornado", "3 have been added to to your tornado file"}, messages)
@@ -230,7 +230,7 @@ Public Class QueryTests
     End Sub
 
     <Fact>
-    Public Sub J21_ListEntryCentresTheMapAndShowsItsDetails()
+    Public Sub ListEntryCentresTheMapAndShowsItsDetails()
         Using frm = Window.Open()
             Window.Retrieve(frm, 1999, 1999)
             frm.lstTornados.SelectedIndex = 1

@@ -1,7 +1,7 @@
 Public Class StartTests
 
     <Fact>
-    Public Sub J1_StartLoadsLayersColoursAndStateTree()
+    Public Sub StartLoadsLayersColoursAndStateTree()
         Using frm = Window.Open()
             For Each sf In {frm.sfWorld, frm.sfCities, frm.sfCounties, frm.sfRoads, frm.sfRivers, frm.sfLakes}
                 Assert.True(sf.NumShapes > 0)
