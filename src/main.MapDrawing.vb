@@ -366,7 +366,7 @@ Partial Public Class main
                         y2(2) = dLat - 0.1
 
                         'count -- number of coordinates
-                        Dim count As Object = 3
+                        Dim count As Integer = 3
 
 
                         'draw polygon
